@@ -1,5 +1,5 @@
 Imports EvreRel
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports Model
 ''' <summary>
 ''' Reads and writes rows of room_building. Each row has a SmallInt key b_no and a text description
@@ -16,7 +16,7 @@ Public Class room_building
         Dim MyDR As OleDbDataReader
 
         Try
-            Dim MyP(0) As System.Data.OleDb.OleDbParameter
+            Dim MyP(0) As Jet.OleDb.OleDbParameter
             MyP(0) = New OleDbParameter("@b_no", OleDbType.SmallInt)
             MyP(0).Value = b_no
             MyCN.CommandText = "select * from room_building where b_no=@b_no"
@@ -82,7 +82,7 @@ Public Class room_building
     Public Function Insert(ByVal MyMD As Model.room_building) As Boolean
         ' OLE DB binds parameters by position, not by name, so this array must follow the order of
         ' the placeholders in the SQL text.
-        Dim MyP(1) As System.Data.OleDb.OleDbParameter
+        Dim MyP(1) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@b_no", OleDbType.SmallInt)
         MyP(0).Value = MyMD.b_no
@@ -102,7 +102,7 @@ Public Class room_building
     ''' 更新一个记录 通过主键
     ''' </summary>
     Public Function Update(ByVal MyMD As Model.room_building) As Boolean
-        Dim MyP(1) As System.Data.OleDb.OleDbParameter
+        Dim MyP(1) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@b_desc", OleDbType.VarChar)
         MyP(0).Value = MyMD.b_desc
@@ -123,7 +123,7 @@ Public Class room_building
     ''' 删除一个记录 通过主键
     ''' </summary>
     Public Function Del(ByVal b_no As Int16) As Boolean
-        Dim MyP(0) As System.Data.OleDb.OleDbParameter
+        Dim MyP(0) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@b_no", OleDbType.SmallInt)
         MyP(0).Value = b_no

@@ -1,5 +1,5 @@
 Imports EvreRel
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports Model
 ''' <summary>
 ''' Reads and writes rows of room_floor. Each row has a SmallInt key fl_no and a text description
@@ -16,7 +16,7 @@ Public Class room_floor
         Dim MyDR As OleDbDataReader
 
         Try
-            Dim MyP(0) As System.Data.OleDb.OleDbParameter
+            Dim MyP(0) As Jet.OleDb.OleDbParameter
             MyP(0) = New OleDbParameter("@fl_no", OleDbType.SmallInt)
             MyP(0).Value = fl_no
             MyCN.CommandText = "select * from room_floor where fl_no=@fl_no"
@@ -82,7 +82,7 @@ Public Class room_floor
     Public Function Insert(ByVal MyMD As Model.room_floor) As Boolean
         ' OLE DB binds parameters by position, not by name, so this array must follow the order of
         ' the placeholders in the SQL text.
-        Dim MyP(1) As System.Data.OleDb.OleDbParameter
+        Dim MyP(1) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@fl_no", OleDbType.SmallInt)
         MyP(0).Value = MyMD.fl_no
@@ -102,7 +102,7 @@ Public Class room_floor
     ''' 更新一个记录 通过主键
     ''' </summary>
     Public Function Update(ByVal MyMD As Model.room_floor) As Boolean
-        Dim MyP(1) As System.Data.OleDb.OleDbParameter
+        Dim MyP(1) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@fl_desc", OleDbType.VarChar)
         MyP(0).Value = MyMD.fl_desc
@@ -123,7 +123,7 @@ Public Class room_floor
     ''' 删除一个记录 通过主键
     ''' </summary>
     Public Function Del(ByVal fl_no As Int16) As Boolean
-        Dim MyP(0) As System.Data.OleDb.OleDbParameter
+        Dim MyP(0) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@fl_no", OleDbType.SmallInt)
         MyP(0).Value = fl_no

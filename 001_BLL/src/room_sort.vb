@@ -1,5 +1,5 @@
 Imports EvreRel
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports Model
 ''' <summary>
 ''' Reads and writes room_sort rows. Each row has a text key rs_no, a description, an Integer
@@ -16,7 +16,7 @@ Public Class room_sort
         Dim MyDR As OleDbDataReader
 
         Try
-            Dim MyP(0) As System.Data.OleDb.OleDbParameter
+            Dim MyP(0) As Jet.OleDb.OleDbParameter
             ' The key is text, so "5" and "05" are different keys. Lookups must use the same
             ' two-digit form that GetNo proposes.
             MyP(0) = New OleDbParameter("@rs_no", OleDbType.VarChar)
@@ -85,7 +85,7 @@ Public Class room_sort
     Public Function Insert(ByVal MyMD As Model.room_sort) As Boolean
         ' OLE DB binds parameters by position, so the four entries must keep the column order of
         ' the INSERT.
-        Dim MyP(3) As System.Data.OleDb.OleDbParameter
+        Dim MyP(3) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@rs_no", OleDbType.VarChar)
         MyP(0).Value = MyMD.rs_no
@@ -109,7 +109,7 @@ Public Class room_sort
     ''' 更新一个记录 通过主键
     ''' </summary>
     Public Function Update(ByVal MyMD As Model.room_sort) As Boolean
-        Dim MyP(3) As System.Data.OleDb.OleDbParameter
+        Dim MyP(3) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@rs_desc", OleDbType.VarChar)
         MyP(0).Value = MyMD.rs_desc
@@ -134,7 +134,7 @@ Public Class room_sort
     ''' 删除一个记录 通过主键
     ''' </summary>
     Public Function Del(ByVal rs_no As String) As Boolean
-        Dim MyP(0) As System.Data.OleDb.OleDbParameter
+        Dim MyP(0) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@rs_no", OleDbType.VarChar)
         MyP(0).Value = rs_no

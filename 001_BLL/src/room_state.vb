@@ -1,5 +1,5 @@
 Imports EvreRel
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports Model
 ''' <summary>
 ''' Reads and writes room_state rows. Each row has a text key rss_no, a description, four Boolean
@@ -17,7 +17,7 @@ Public Class room_state
         Dim MyDR As OleDbDataReader
 
         Try
-            Dim MyP(0) As System.Data.OleDb.OleDbParameter
+            Dim MyP(0) As Jet.OleDb.OleDbParameter
             MyP(0) = New OleDbParameter("@rss_no", OleDbType.VarChar)
             ' The key is text, so lookups must use the same two-digit form that GetNo proposes.
             ' For example, "03" matches but "3" does not.
@@ -98,7 +98,7 @@ Public Class room_state
     Public Function Insert(ByVal MyMD As Model.room_state) As Boolean
         ' OLE DB binds parameters by position, not by name. These eight entries must keep the
         ' column order of the INSERT statement exactly.
-        Dim MyP(7) As System.Data.OleDb.OleDbParameter
+        Dim MyP(7) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@rss_no", OleDbType.VarChar)
         MyP(0).Value = MyMD.rss_no
@@ -132,7 +132,7 @@ Public Class room_state
     ''' 更新一个记录 通过主键
     ''' </summary>
     Public Function Update(ByVal MyMD As Model.room_state) As Boolean
-        Dim MyP(7) As System.Data.OleDb.OleDbParameter
+        Dim MyP(7) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@rss_desc", OleDbType.VarChar)
         MyP(0).Value = MyMD.rss_desc
@@ -165,7 +165,7 @@ Public Class room_state
     ''' 删除一个记录 通过主键
     ''' </summary>
     Public Function Del(ByVal rss_no As String) As Boolean
-        Dim MyP(0) As System.Data.OleDb.OleDbParameter
+        Dim MyP(0) As Jet.OleDb.OleDbParameter
         Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@rss_no", OleDbType.VarChar)
         MyP(0).Value = rss_no

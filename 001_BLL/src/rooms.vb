@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Public Class rooms
     Inherits BLL.standard
 

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Public Class sys_door_card_sort
     Inherits BLL.standard
 

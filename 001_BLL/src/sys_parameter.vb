@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Public Class sys_parameter
     Inherits BLL.standard
 

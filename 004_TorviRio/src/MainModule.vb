@@ -171,7 +171,7 @@ Module MainModule
     ''' <summary>
     ''' Saves one issued-card row and returns "1" on success, "0" otherwise.
     ''' </summary>
-    Public Function CardRecord(ByVal cardno As String, ByVal createuser As String, ByVal cardtype As String, ByVal r_no As String, ByVal cname As String, ByVal cardcontent As String, ByVal b_no As Short, ByVal fl_no As Short, ByVal child_no As Short) As String
+    Public Function CardRecord(ByVal cardno As String, ByVal createuser As String, ByVal cardtype As String, ByVal r_no As String, ByVal cname As String, Optional ByVal cardcontent As String = "", Optional ByVal b_no As Short = 0, Optional ByVal fl_no As Short = 0, Optional ByVal child_no As Short = 0) As String
         Dim myCardBLL As New BLL.card_record
         Dim myCardModel As New Model.card_record
         With myCardModel

@@ -46,7 +46,7 @@ Public Class frmImports
 
 
         '清空房间状态现有数据
-        Dim billheadBLL_v2 As New bill_psal_head
+        Dim billheadBLL_v2 As New BLL.bill_psal_head
         billheadBLL_v2.DelALL()
 
 

@@ -5,7 +5,7 @@ Imports Model
 Imports BLL
 
 Public Class frmTeamEnd
-    Dim bus_s As New bill_psal_head
+    Dim bus_s As New BLL.bill_psal_head
     Public SelectOK As Boolean = False
 
     Private Sub frmTeamEnd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Configuration
 Public Class MyAccessHelper
     Private CN As New OleDbConnection

@@ -1,0 +1,8 @@
+''' <summary>
+''' Shows the main window's title (frmMain sets lbTitle) and closes.
+''' </summary>
+Public Class frmAbout
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        Me.Close()
+    End Sub
+End Class
