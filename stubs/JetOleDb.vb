@@ -1,9 +1,10 @@
 ' Stand-in for the Jet OLE DB provider (System.Data.OleDb on the Access engine), which Mono does not
 ' implement. The classes carry the names and members the program calls and hand the work to SQLite
 ' through Mono.Data.Sqlite, so torvirio.mdb is a SQLite file. Of Jet they mirror only this: a file
-' that is missing (or is no database) fails to open; parameters bind by position; True is -1; and in
-' the SQL text "select top N", #date# literals and right(x, n). Dates are stored as sortable text
-' 'yyyy-MM-dd HH:mm:ss'; a column declared DATETIME reads back as a Date, one declared BIT as a Boolean.
+' that is missing (or is no database) fails to open; parameters bind by position; True is -1 (also
+' the literal True in the SQL text); and in the SQL text "select top N", #date# and right(x, n).
+' Dates are stored as sortable text 'yyyy-MM-dd HH:mm:ss'; a column declared DATETIME reads back as
+' a Date, one declared BIT as a Boolean.
 Imports System.Data.Common
 Imports System.Globalization
 Imports System.Text
