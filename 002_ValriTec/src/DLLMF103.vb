@@ -17,25 +17,25 @@ Module DLLMF103
     Declare Function MIF103_Beep Lib "MFDLL.dll" Alias "Beep" (ByVal Time As Integer) As Integer
     '设置机器密码
     '函数语法：int SetMachinePassword（char *pwd）
-    Declare Function MIF103_SetMachinePassword Lib "MFDLL.dll" Alias "SetMachinePassword" (ByRef pwd As String) As Integer
+    Declare Function MIF103_SetMachinePassword Lib "MFDLL.dll" Alias "SetMachinePassword" (ByVal pwd As String) As Integer
     '重新设置机器号
     '函数语法：int SetMachineCode(unsigned long Code)
-    Declare Function MIF103_SetMachineCode Lib "MFDLL.dll" Alias "SetMachineCode" (ByRef Code As String) As Integer
+    Declare Function MIF103_SetMachineCode Lib "MFDLL.dll" Alias "SetMachineCode" (ByVal Code As String) As Integer
     '获取机器号
     '函数语法：int GetMachineCode(unsigned long * Code)
-    Declare Function MIF103_GetMachineCode Lib "MFDLL.dll" Alias "GetMachineCode" (ByRef Code As String) As Integer
+    Declare Function MIF103_GetMachineCode Lib "MFDLL.dll" Alias "GetMachineCode" (ByVal Code As String) As Integer
     '检查卡片（取得卡号）
     '函数语法：int GetCardNo（unsigned long * CardNo）
-    Declare Function MIF103_GetCardNo Lib "MFDLL.dll" Alias "GetCardNo" (ByRef CardNo As String) As Integer
+    Declare Function MIF103_GetCardNo Lib "MFDLL.dll" Alias "GetCardNo" (ByVal CardNo As String) As Integer
     '读取数据
     '函数语法：int ReadData（char* CData，char * password，int thesector，int count）
-    Declare Function MIF103_ReadData Lib "MFDLL.dll" Alias "ReadData" (ByRef CData As String, ByRef password As String, ByVal thesector As Integer, ByVal count As Integer) As Integer
+    Declare Function MIF103_ReadData Lib "MFDLL.dll" Alias "ReadData" (ByVal CData As String, ByVal password As String, ByVal thesector As Integer, ByVal count As Integer) As Integer
     '发行数据
     '函数语法：int IssueData（char * CData， char * password，int thesector，int count）
-    Declare Function MIF103_IssueData Lib "MFDLL.dll" Alias "IssueData" (ByRef CData As String, ByRef password As String, ByVal thesector As Integer, ByVal count As Integer) As Integer
+    Declare Function MIF103_IssueData Lib "MFDLL.dll" Alias "IssueData" (ByVal CData As String, ByVal password As String, ByVal thesector As Integer, ByVal count As Integer) As Integer
     '更改密码
     '函数语法：int SetPassword（char * oldpwd,char *newpwd, int ntype,int sector ）；
-    Declare Function MIF103_SetPassword Lib "MFDLL.dll" Alias "SetPassword" (ByRef oldpwd As String, ByRef newpwd As String, ByVal ntype As Integer, ByVal sector As Integer) As Integer
+    Declare Function MIF103_SetPassword Lib "MFDLL.dll" Alias "SetPassword" (ByVal oldpwd As String, ByVal newpwd As String, ByVal ntype As Integer, ByVal sector As Integer) As Integer
     '初始化S70卡
     Declare Function MIF103_InitS70 Lib "MFDLL.dll" Alias "InitS70" () As Integer
     '清空S70卡数据内容
