@@ -2,8 +2,9 @@
  * built as libMFDLL.so; Mono loads it for `Lib "MFDLL.dll"` from the program's folder.
  * Written from its callers in ValriTec (ManageCard.iMIF103_*, iT555703_*), not from the device.
  *
- * The encoder is always connected; the card on it is the file named by TORVIRIO_CARD, or card.txt
- * beside this library (format in card.c). No file: no card.
+ * The encoder answers unless TORVIRIO_ENCODER is "off" (then InitMachine fails, as with the encoder
+ * unplugged); the card on it is the file named by TORVIRIO_CARD, or card.txt beside this library
+ * (format in card.c). No file: no card.
  *
  * Addresses: `thesector` of ReadData/IssueData is the first block (the callers pass sector * 4),
  * `count` the number of 16-byte blocks, and CData holds 32 hex characters per block. A block never
@@ -20,6 +21,7 @@
 #include "card.h"
 
 #include <stdio.h>
+#include <stdlib.h>
 #include <string.h>
 
 #define OK 0
@@ -66,8 +68,9 @@ static int sectors_open(const struct card *c, int first, int count, const char *
 
 int InitMachine(void)
 {
-    machine_ready = 1;
-    return OK;
+    const char *v = getenv("TORVIRIO_ENCODER");
+    machine_ready = v == NULL || strcmp(v, "off") != 0;
+    return machine_ready ? OK : FAILED;
 }
 
 int CheckMachine(void)
