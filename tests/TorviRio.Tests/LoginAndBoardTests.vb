@@ -46,3 +46,45 @@ Public Class LoginAndBoardTests
         login.Hide()
     End Sub
 End Class
+
+''' <summary>Job 2: one tile per room in its state's colours, filtered by the tree's checked nodes.</summary>
+Public Class BoardTests
+    Public Sub New()
+        TestDb.Reset()
+        TestDb.AddRooms()
+        TestDb.Exec("update rooms set is_empty=0, is_clean=0 where r_no='1102'; update rooms set is_repair=-1, is_clean=0 where r_no='2101'")
+    End Sub
+
+    Private Function Tiles(ByVal main As frmMain) As List(Of RoomControl.RoomControl)
+        Return main.FlowLayoutPanel1.Controls.Cast(Of RoomControl.RoomControl).ToList()
+    End Function
+
+    <Fact>
+    Public Sub TilesFollowStatesAndTheCheckedNodes()
+        MainModule.MyUser = New BLL.users().SelectOne("admin")
+        Dim main As New frmMain
+        MsgBoxes.Answer(Sub() main.Show())
+        Dim all = Tiles(main)
+        Assert.Equal({"1101", "1102", "1201", "2101"}, all.Select(Function(t) t.RoomNo).OrderBy(Function(n) n))
+        Dim occupied = all.Single(Function(t) t.RoomNo = "1102")
+        Assert.Equal("住脏房", occupied.RoomState)
+        Assert.Equal(Color.FromArgb(128, 0, 64), occupied.ColorBG)
+        Assert.False(all.Single(Function(t) t.RoomNo = "2101").Menu_Enable)
+
+        Dim tree = main.TreeView1
+        ' One building and one floor checked: both terms must match.
+        tree.Nodes.Find("building_1", True)(0).Checked = True
+        tree.Nodes.Find("floor_1", True)(0).Checked = True
+        main.FillRooms()
+        Assert.Equal({"1101", "1102"}, Tiles(main).Select(Function(t) t.RoomNo).OrderBy(Function(n) n))
+        ' A state node filters on its text; a checked group means all of it.
+        tree.Nodes.Find("state_空净房", True)(0).Checked = True
+        main.FillRooms()
+        Assert.Equal({"1101"}, Tiles(main).Select(Function(t) t.RoomNo))
+        tree.Nodes.Find("room_state", False)(0).Checked = True
+        tree.Nodes.Find("sort_02", True)(0).Checked = True
+        main.FillRooms()
+        Assert.Equal({"1102"}, Tiles(main).Select(Function(t) t.RoomNo))
+        main.Hide()
+    End Sub
+End Class
