@@ -1,6 +1,7 @@
 ''' <summary>
 ''' A DataSet in a form BinaryFormatter keeps small: the set's name, and per table its name, its
 ''' columns' names and types, and its rows as arrays of values (MyFunctions.DataSetToByte_BF*).
+''' Rows deleted and not yet accepted are left out (their values can no longer be read).
 ''' </summary>
 <Serializable()> _
 Public Class DataSetSurrogate
@@ -16,7 +17,7 @@ Public Class DataSetSurrogate
             tableNames.Add(dt.TableName)
             columnNames.Add(dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
             columnTypes.Add(dt.Columns.Cast(Of DataColumn).Select(Function(c) c.DataType).ToArray())
-            rows.Add(dt.Rows.Cast(Of DataRow).Select(Function(r) r.ItemArray).ToList())
+            rows.Add(dt.Rows.Cast(Of DataRow).Where(Function(r) r.RowState <> DataRowState.Deleted).Select(Function(r) r.ItemArray).ToList())
         Next
     End Sub
 
