@@ -164,7 +164,6 @@ Partial Class frmUsers
         'DataColumn4
         '
         Me.DataColumn4.ColumnName = "rights"
-        Me.DataColumn4.DataType = GetType(Single)
         '
         'lbUid
         '
