@@ -26,6 +26,9 @@ Public Class frmCardRecord
             CBrno.Items.Add(rooms(i).r_no)
         Next
 
+        ' Resize ran while the form was scaled to its font, before its buttons were: size the grid again.
+        frmCardRecord_Resize(Me, e)
+
         '限制系统管理员权限
         Select Case SysPara.card_id
             Case 6
