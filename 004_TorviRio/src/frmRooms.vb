@@ -175,7 +175,7 @@ Public Class frmRooms
             If MsgBox("确定删除当前房间：" & DataGridView1.CurrentRow.Cells(0).Value & "？！", vbOKCancel + vbQuestion, "提示") = vbCancel Then Exit Sub
 
             If bus.Del(DataGridView1.CurrentRow.Cells(0).Value) Then
-                DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
+                DataSet1.Tables(0).Rows.Remove(DataSet1.Tables(0).Rows.Find(DataGridView1.CurrentRow.Cells(0).Value))
                 frmMain.FillRooms()
                 MsgBox("删除成功！", MsgBoxStyle.Information, "提示")
             Else

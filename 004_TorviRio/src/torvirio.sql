@@ -11,7 +11,9 @@ CREATE TABLE rooms (r_no VARCHAR(10) PRIMARY KEY, rs_no VARCHAR(10) NOT NULL, b_
 CREATE TABLE card_record (idd VARCHAR(20) NOT NULL, ddate DATETIME NOT NULL, cardno VARCHAR(30) NOT NULL DEFAULT '', createuser VARCHAR(50) NOT NULL DEFAULT '', cardtype VARCHAR(20) NOT NULL DEFAULT '', r_no VARCHAR(50) NOT NULL DEFAULT '', cname VARCHAR(50) NOT NULL DEFAULT '', cardcontent VARCHAR(255) NOT NULL DEFAULT '', b_no SMALLINT NOT NULL DEFAULT 0, fl_no SMALLINT NOT NULL DEFAULT 0, child_no SMALLINT NOT NULL DEFAULT 0, is_lost BOOLEAN NOT NULL DEFAULT 0);
 CREATE TABLE bill_psal_head (ono VARCHAR(20) PRIMARY KEY, r_no VARCHAR(10) NOT NULL, is_clock BOOLEAN NOT NULL DEFAULT 0, begin_time DATETIME NOT NULL, end_time DATETIME NOT NULL, t_count INTEGER NOT NULL DEFAULT 1, teams VARCHAR(50) NOT NULL DEFAULT '', clients VARCHAR(50) NOT NULL DEFAULT '', cc_number VARCHAR(50) NOT NULL DEFAULT '', sex BOOLEAN NOT NULL DEFAULT -1, foregift DOUBLE NOT NULL DEFAULT 0, sal_price DOUBLE NOT NULL DEFAULT 0, remark VARCHAR(255) NOT NULL DEFAULT '', is_end BOOLEAN NOT NULL DEFAULT 0);
 
--- A room with its sort, building, floor and the room state whose four flags equal the room's.
+-- A room with its sort, building, floor and room state: the state whose four flags equal the room's;
+-- a hired room takes the hired state and a room under repair the repair state whatever its other
+-- flags (as its tile shows: hire over repair over clean), so every flag set frmRooms can save has one.
 CREATE VIEW vi_rooms AS
 SELECT r.r_no, r.rs_no, s.rs_desc, s.rs_price, s.child_count, r.b_no, b.b_desc, r.fl_no, f.fl_desc,
        r.is_empty, r.is_clean, r.is_repair, r.is_hire, t.rss_no, t.rss_desc, t.bg_color, t.fore_color
@@ -19,7 +21,8 @@ FROM rooms r
 INNER JOIN room_sort s ON s.rs_no = r.rs_no
 INNER JOIN room_building b ON b.b_no = r.b_no
 INNER JOIN room_floor f ON f.fl_no = r.fl_no
-INNER JOIN room_state t ON t.is_empty = r.is_empty AND t.is_clean = r.is_clean AND t.is_repair = r.is_repair AND t.is_hire = r.is_hire;
+INNER JOIN room_state t ON t.is_hire = r.is_hire AND (r.is_hire OR t.is_repair = r.is_repair)
+  AND (r.is_hire OR r.is_repair OR (t.is_empty = r.is_empty AND t.is_clean = r.is_clean));
 
 INSERT INTO users VALUES ('admin', '管理员', 'admin', '111');
 INSERT INTO sys_parameter VALUES (6, 1, 3, 'FFFFFFFFFFFF', '1900-01-01 12:00:00', '4', 0);
