@@ -8,8 +8,8 @@ Public Class SetupTests
         TestDb.AddRooms()
     End Sub
 
-    Private Shared Function Q(ByVal sql As String, Optional ByVal file As String = "torvirio.mdb") As String
-        Using cn As New SqliteConnection("Data Source=" & IO.Path.Combine(TestDb.Folder, file))
+    Private Shared Function Q(ByVal sql As String) As String
+        Using cn As New SqliteConnection("Data Source=" & IO.Path.Combine(TestDb.Folder, "torvirio.mdb"))
             cn.Open()
             Using cmd As New SqliteCommand(sql, cn)
                 Return CStr(cmd.ExecuteScalar())
