@@ -850,11 +850,11 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                ' Month, day, hour, minute and second are read from positions 41, 39, 35, 33 and
-                ' 31 in that order. This card uses the full current year rather than the century
-                ' prefix.
-                returnList.Add(Year(Now) & "-" & Mid$(DataStr, 41, 2) & "-" & Mid$(DataStr, 39, 2) & " " & Mid$(DataStr, 35, 2) & ":" & Mid$(DataStr, 33, 2) & ":" _
-                    & Mid$(DataStr, 31, 2))
+                ' Month, day, hour, minute and second are read from positions 39, 35, 33, 31 and
+                ' 29 in that order (frmCard_time.TimeStr; 37 is the weekday, 41 the year). This card
+                ' uses the full current year rather than the century prefix.
+                returnList.Add(Year(Now) & "-" & Mid$(DataStr, 39, 2) & "-" & Mid$(DataStr, 35, 2) & " " & Mid$(DataStr, 33, 2) & ":" & Mid$(DataStr, 31, 2) & ":" _
+                    & Mid$(DataStr, 29, 2))
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")

@@ -36,16 +36,16 @@ Public Class frmCardData
 
         spaceMsg = ""
 
-        ' One progress step per sector, so Maximum must match the loop's upper bound of 16.
-        Me.ProgressBar1.Maximum = 16
+        ' One progress step per sector, so Maximum must match the loop's upper bound of 15.
+        Me.ProgressBar1.Maximum = 15
         Me.ProgressBar1.Value = 0
 
         ' Disabled for the whole loop so no other card command can start mid-write.
         Me.Enabled = False
 
-        For i = 1 To 16
-            ' The block argument is i * 4 (4, 8, ..., 64). A result of 0 counts as failure for
-            ' that sector, and the loop continues with the next one.
+        For i = 1 To 15
+            ' The block argument is i * 4 (4, 8, ..., 60): sectors 1 to 15, the last an S50 card
+            ' has. A result of 0 counts as failure for that sector, and the loop continues.
             result = COMWriteCard(cardID, comID, strData, i * 4, pwd)
             If result = 0 Then
                 spaceMsg = spaceMsg + "第" + i.ToString + "扇区，"

@@ -58,8 +58,8 @@ Public Class frmCard_time
                 ' ComboBox1.Text is converted to minutes here; for example, 09:58 plus 2 writes
                 ' HHmm as 1000.
                 data = card_type & hotel_id & "0000000100" & Format(DTPTime.Value.AddMinutes(ComboBox1.Text), "yyMMddHHmm") & "000000000000000000CC"
-            Case 4
-                ' Interface 4 is given the sector times four; for example, sector 3 becomes 12.
+            Case 6
+                ' Interface 6 is given the sector times four; for example, sector 3 becomes 12.
                 card_area = card_area * 4
                 card_type = "08"
                 Dim sTime As String

@@ -53,10 +53,10 @@ Public Class frmCard_urgent
         Select Case card_id
             Case 2, 7
                 data = card_type & hotel_id & "0000000100" & S_Time1 & E_Time1 & typeA & typeB & Reseverd
-            Case 4
-                ' As on the time card, interface 4 gets the sector times four.
+            Case 6
+                ' As on the time card, interface 6 gets the sector times four.
                 card_area = card_area * 4
-                ' Interface 4 uses type "06", while interfaces 2 and 7 use "5".
+                ' Interface 6 uses type "06", while interfaces 2 and 7 use "5".
                 card_type = "06"
                 ' Start and end stay as plain yyMMddHHmm here, with no weekday reordering.
                 data = card_type & "02" & hotel_id & "00000000" & S_Time1 & E_Time1 & "0000000000000000000000000000000000000000000000000000000000"

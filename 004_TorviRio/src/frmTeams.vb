@@ -213,7 +213,7 @@ Public Class frmTeams
             Case 6
                 ' Type 6 carries the main room plus up to four extra doors from txtRno2. Each door
                 ' entry is "room-code" and entries are joined by "+". Entries after the fourth are
-                ' ignored, and unknown rooms leave their slot at "00".
+                ' ignored, and unknown rooms leave their slot at "00"; an empty txtRno2 gives none.
                 sector = sector * 4
                 dis = "12"
                 card_ver = "03"
@@ -234,7 +234,7 @@ Public Class frmTeams
                 Dim fn4 As String = "00"
                 Dim tn4 As String = "00"
                 '多卡处理
-                Dim tmp() As String = txtRno2.Text.Split("+")
+                Dim tmp() As String = txtRno2.Text.Split(New Char() {"+"c}, StringSplitOptions.RemoveEmptyEntries)
                 Dim tmpno As String
                 Dim tmpt As String
                 For i As Int16 = 0 To tmp.Length - 1

@@ -25,13 +25,13 @@ Public Class frmTest
         Pwd = SysPara.pwd
         Select Case card_id
             Case 2, 7 'T80/T80B EM4305
-                ' Types 2 and 7 replace the head with "FF"; type 4 keeps the head built above.
+                ' Types 2 and 7 replace the head with "FF"; types 4 and 6 keep the head built above.
                 hexHead2 = "FF" : StrToWrite = hexHead2 & hotel_id & "00000000000000000000000000000000000000CC"
             Case 4 'T80C EM4305
                 StrToWrite = hexHead2 & hotel_id & "00000000000000000000000000000000000000CC"
             Case 6 'A4424
                 Sector = Sector * 4
-                StrToWrite = "02" & hotel_id & "00000000000000000000000000000000000000000000000000000000000000000000000000000000000000"
+                StrToWrite = hexHead2 & "02" & hotel_id & "00000000000000000000000000000000000000000000000000000000000000000000000000000000000000"
             Case Else : StrToWrite = ""
         End Select
         result = COMWriteCard(card_id, com_id, StrToWrite, Sector, Pwd)
