@@ -126,6 +126,9 @@ Public Class frmCardData
         ' Picks the first entry so CInt(CBCardIndex.Text) always has a value. DropDownList limits
         ' it to 1–19.
         CBCardIndex.SelectedIndex = 0
+        ' Sized again once the form is scaled to its font: Mono raises Resize while the buttons
+        ' still have their unscaled places, and the text box then covers them.
+        frmCardData_Resize(Me, EventArgs.Empty)
     End Sub
 
     Private Sub cmdWrite4150_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWrite4150.Click

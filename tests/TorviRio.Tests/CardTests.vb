@@ -164,6 +164,8 @@ Public Class CardTests
     Public Sub CardDataFormClearsS50InitsAndReadsS70AndWritesAndReads4150()
         Dim data As New frmCardData
         data.Show()
+        ' The S50 and S70 buttons stay above the progress bar and the text box.
+        Assert.True(data.ProgressBar1.Top >= data.cmdInitCard50.Bottom)
         File.WriteAllText(Card, "kind S50" & vbLf & "block 8 11111111111111111111111111111111" & vbLf & "block 62 22222222222222222222222222222222" & vbLf)
         Assert.Equal("全部扇区，写卡成功，操作完毕！", MsgBoxes.Answer(Sub() data.cmdInitCard50.PerformClick())(2))
         Assert.Equal(New String("0"c, 96), MainModule.COMReadCard(6, 1, 60, "FFFFFFFFFFFF"))
