@@ -8,6 +8,7 @@ Imports TorviRio
 ''' RoomLastIndex. Writing needs CanWriteCard and reading RegSucceed: the tests set RegSucceed.
 ''' </summary>
 Public Class CardTests
+    Implements IDisposable
     Private Const Hotel As String = "12AB34"
     Private ReadOnly Card As String
 
@@ -19,6 +20,11 @@ Public Class CardTests
         MainModule.RegModel = New Model.sys_reg_code With {.hotel_id = Hotel}
         MainModule.MyUser = New BLL.users().SelectOne("admin")
         MainModule.RegSucceed = True
+    End Sub
+
+    ''' <summary>Later tests find the program unregistered, as it starts.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        MainModule.RegSucceed = False
     End Sub
 
     ''' <summary>What frmTest shows for the card on the encoder (type, card field, room, building,
