@@ -16,7 +16,6 @@ Namespace Jet.OleDb
         SmallInt = 2
         [Integer] = 3
         [Double] = 5
-        Currency = 6
         [Date] = 7
         [Boolean] = 11
         VarChar = 200
