@@ -28,7 +28,7 @@ Public Class frmLogin
         Else
             If LoginCount = 3 Then
                 MsgBox("超过三次用户或密码错误！", vbInformation, "提示")
-                Application.Exit()
+                End
             End If
             MyMD = MyCLS.SelectOne(txtUid.Text)
             If MyMD Is Nothing Then

@@ -155,6 +155,7 @@ Public Class frmPsal
             If txtOno.Text = "" Then
                 .ono = Format(Now, "yyMMddHHmmssfff")
                 SaveOK = psal.Insert(mod_psal)
+                If SaveOK Then txtOno.Text = .ono
             Else
                 .ono = txtOno.Text
                 SaveOK = psal.Update(mod_psal)

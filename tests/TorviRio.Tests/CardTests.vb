@@ -74,7 +74,9 @@ Public Class CardTests
         Assert.Equal({"宾客卡-写卡成功！"}, MsgBoxes.Answer(Sub() psal.cmdCard.PerformClick()))
         Dim start = Format(psal.DTPBeginTime.Value.AddHours(-1), "yyyy-MM-dd HH:mm")
         Dim leave = Format(psal.DTPLeaveTime.Value, "yyyy-MM-dd HH:mm")
-        psal.Close()
+        ' 确定 after 制卡 saves the same stay again.
+        Assert.Equal({"保存成功！"}, MsgBoxes.Answer(Sub() psal.cmdOK.PerformClick()))
+        Assert.Equal(1, CInt(TestDb.Query("select count(*) from bill_psal_head where r_no='1101'")))
         Assert.False(New BLL.rooms().SelectOne("1101").is_empty)
         ' The guest card opens 1101 and, as its second door, 1201 (sub-room 01).
         Assert.Equal({"宾客卡", "3", "1101", "A栋", "一楼", "1201-01", start, leave, ""}, ReadInTest())

@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports Mono.Data.Sqlite
 Imports TorviRio
 
 ''' <summary>Jobs 3 and 5 without cards: check in, edit and check out in frmPsal; team check-in and check-out.</summary>
@@ -12,15 +11,6 @@ Public Class StayTests
         MainModule.MyUser = New Model.users With {.uid = "admin", .uname = "admin", .rights = "111"}
         MainModule.SysPara = New BLL.sys_parameter().SelectOne()
     End Sub
-
-    Private Shared Function Query(ByVal sql As String) As Object
-        Using cn As New SqliteConnection("Data Source=" & IO.Path.Combine(TestDb.Folder, "torvirio.mdb"))
-            cn.Open()
-            Using cmd As New SqliteCommand(sql, cn)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
     ''' <summary>A stay from 2030-05-01 14:00 to 2030-05-03 12:00 for guest Li; an open one occupies the room.</summary>
     Private Shared Sub Stay(ByVal ono As String, ByVal r_no As String, Optional ByVal teams As String = "", Optional ByVal is_end As Integer = 0)

@@ -37,6 +37,16 @@ Public Module TestDb
         End Using
     End Sub
 
+    ''' <summary>The first value SQL finds in the test database.</summary>
+    Public Function Query(ByVal sql As String) As Object
+        Using cn As New SqliteConnection("Data Source=" & Path.Combine(Folder, "torvirio.mdb"))
+            cn.Open()
+            Using cmd As New SqliteCommand(sql, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
     ''' <summary>Two buildings, two floors, two sorts and four rooms, all empty and clean.</summary>
     Public Sub AddRooms()
         Exec("insert into room_building values (1,'A栋'),(2,'B栋');" &
