@@ -265,11 +265,11 @@ Module DDLModule
         If bScratch - Asc("0") >= 0 And bScratch - Asc("0") <= 9 Then MyStrToByte = MyStrToByte + (bScratch - Asc("0"))
     End Function
 
-    Public Function VarPtr(ByVal o As Object) As Int64
+    Public Function VarPtr(ByVal o As Object) As IntPtr
         Dim hWnd As Runtime.InteropServices.GCHandle
-        Dim Ptr As Int64
+        Dim Ptr As IntPtr
         hWnd = Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
-        Ptr = hWnd.AddrOfPinnedObject.ToInt64
+        Ptr = hWnd.AddrOfPinnedObject
         hWnd.Free()
         VarPtr = Ptr
     End Function

@@ -141,3 +141,19 @@ int card_save(const char *path, const struct card *c)
     if (fclose(f) != 0 || rename(tmp, path) != 0) { remove(tmp); return -1; }
     return 0;
 }
+
+int card_bytes(struct card *c, int off, unsigned char *buf, int n, int put)
+{
+    int i, b;
+    if (off < 0 || n < 0 || off + n > c->blocks * CARD_BLOCK_BYTES) return -1;
+    for (i = 0; i < n; i++) {
+        b = (off + i) / CARD_BLOCK_BYTES;
+        if (put) {
+            c->data[b][(off + i) % CARD_BLOCK_BYTES] = buf[i];
+            c->written[b] = 1;
+        } else {
+            buf[i] = c->data[b][(off + i) % CARD_BLOCK_BYTES];
+        }
+    }
+    return 0;
+}

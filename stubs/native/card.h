@@ -39,6 +39,12 @@ int card_sectors(const struct card *c);
 int card_first_block(int sector);
 int card_sector_blocks(int sector);
 
+/* The card as one run of bytes (byte n is byte n % 16 of block n / 16), for the encoders that
+ * address 4-byte blocks or a record rather than 16-byte blocks: copies n bytes at offset off out
+ * of the card into buf, or, with put, from buf onto the card (marking their blocks written).
+ * 0, or -1 when they are not all on the card. */
+int card_bytes(struct card *c, int off, unsigned char *buf, int n, int put);
+
 /* Hex text helpers: 1 when s holds at least n hex digits (n == 0: the whole string, non-empty). */
 int hex_ok(const char *s, size_t n);
 int hex_val(int ch);

@@ -197,6 +197,41 @@ Public Class CardTests
         data.Close()
     End Sub
 
+    <Fact>
+    Public Sub T5557AndMif1EncodersWriteAGuestCardThatReadsBackAndFailWithoutACard()
+        For Each encoder In {2S, 4S}
+            MainModule.SysPara.card_id = encoder
+            File.WriteAllText(Card, "")
+            Dim psal As New frmPsal
+            psal.txtRno.Text = "1102"
+            psal.Show()
+            Assert.Equal({"宾客卡-写卡成功！"}, MsgBoxes.Answer(Sub() psal.cmdCard.PerformClick()))
+            Assert.Equal({"宾客卡", "1102", "A栋", "一楼"}, ReadInTest().Where(Function(s, i) i = 0 Or i >= 2 And i <= 4))
+            File.Delete(Card)
+            Assert.Equal({"写卡失败！"}, MsgBoxes.Answer(Sub() psal.cmdCard.PerformClick()))
+            psal.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub T5557DataCardTakesItsNumberAndListsTheDoorRecordsALockLeft()
+        MainModule.SysPara.card_id = 2
+        ' 4-byte blocks: 3 ends with the building (2), 4 begins with floor 1 and room 5, and 5 and 6
+        ' hold a record: guest card 7 opened the door at 25-12-15 18:30:00.
+        File.WriteAllText(Card, "block 0 00000000000000000000000000000002" & vbLf & "block 1 01050000010725121518300000000000" & vbLf)
+        Dim data As New frmCardData
+        data.Show()
+        Assert.Equal({"读4150数据卡成功！"}, MsgBoxes.Answer(Sub() data.cmdRead4150.PerformClick()))
+        Assert.StartsWith("楼栋编号:2 楼层编号:1 房间编号:5" & vbCrLf & "7     宾客卡    25-12-15 18:30:00" & vbCrLf, data.txtData.Text)
+        data.CBCardIndex.SelectedIndex = 2
+        Assert.Equal({"制4150数据卡成功！"}, MsgBoxes.Answer(Sub() data.cmdWrite4150.PerformClick()))
+        ' Data card 3 is lock number 27 (1B) in block 15.
+        Assert.Contains("block 3 0000000000000000000000000A00111B", File.ReadAllText(Card))
+        File.Delete(Card)
+        Assert.Equal({"读4150数据卡失败！"}, MsgBoxes.Answer(Sub() data.cmdRead4150.PerformClick()))
+        data.Close()
+    End Sub
+
     ''' <summary>A 96-character MIF103 card: kind, hotel, two dates, building, floor, room, sub-room
     ''' and the extra doors, padded with zeros.</summary>
     Private Shared Function Card103(ByVal kind As String, ByVal hotelNo As String, ByVal rest As String) As String

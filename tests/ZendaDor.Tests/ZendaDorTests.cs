@@ -14,7 +14,7 @@ public class ZendaDorTests
     }
 
     [Fact]
-    public void WritesAndReadsBackACardOnBothEncoders()
+    public void WritesAndReadsBackACardOnEachEncoder()
     {
         CardFile("TORVIRIO_CARD", "");
         CardFile("TORVIRIO_MEIGAO_CARD", "block 0 " + new string('1', 32) + "\nblock 5 " + new string('5', 32) + "\n");
@@ -34,5 +34,12 @@ public class ZendaDorTests
         string image = zd.iMeiGao_ReadCard(1);
         Assert.Equal(new string('1', 32) + new string('0', 68) + "0102030405" + new string('0', 24) + "11223344"
             + new string('0', 10) + "AABBCCDDEEFF0011" + new string('5', 24), image);
+
+        // T5557 and MIF1: the 48-character key record reads back as written.
+        string record = "011234560101020300250101120025010212000800180003";
+        Assert.Equal(1, zd.iT5557_WriteCard(1, record));
+        Assert.Equal(record, zd.iT5557_ReadCard(1));
+        Assert.Equal(1, zd.iMIF1_WriteCard(1, "02" + record.Substring(2)));
+        Assert.Equal("02" + record.Substring(2), zd.iMIF1_ReadCard(1));
     }
 }
