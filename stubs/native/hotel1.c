@@ -8,12 +8,9 @@
  * (ManageCard's Keys) in sector 1, the first 24 bytes of blocks 4 and 5; a card never written reads
  * as zeros. commhandle is the handle auto_open gave, above 0.
  *
- * Return codes (the callers only test for 0): 0 done, 1 no handle, no encoder or bad argument,
+ * Return codes (the callers only test for 0): 0 done, 1 no handle or bad argument,
  * 2 no card, 3 card file error. */
 #include "card.h"
-
-#include <stdlib.h>
-#include <string.h>
 
 #define OK 0
 #define FAILED 1
@@ -28,12 +25,11 @@ int rdkey_mif1(int commhandle, unsigned char *keyinfo);
 /* Moves the key record between the card and keyinfo; saves the card after a put. */
 static int record_io(int commhandle, unsigned char *keyinfo, int put)
 {
-    const char *v = getenv("TORVIRIO_ENCODER");
     char path[4096];
     struct card c;
     int r;
 
-    if (commhandle <= 0 || keyinfo == NULL || (v != NULL && strcmp(v, "off") == 0)) return FAILED;
+    if (commhandle <= 0 || keyinfo == NULL) return FAILED;
     if (card_path(path, sizeof path, "TORVIRIO_CARD", "card.txt", (const void *)&rdkey_mif1) != 0) return FILE_ERROR;
     r = card_load(path, &c);
     if (r == 0) return NO_CARD;

@@ -28,8 +28,8 @@ static int open_port(int port)
 static int *find_handle(int commhandle)
 {
     int i;
-    for (i = 0; i < MAX_HANDLES; i++)
-        if (commhandle > 0 && open_handles[i] == commhandle) return &open_handles[i];
+    for (i = 0; commhandle > 0 && i < MAX_HANDLES; i++)
+        if (open_handles[i] == commhandle) return &open_handles[i];
     return NULL;
 }
 
