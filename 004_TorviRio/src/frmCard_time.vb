@@ -50,11 +50,10 @@ Public Class frmCard_time
         Dim temp As Byte
         temp = CByte(card_type)
         card_type = MyHexToStr(temp)  ' 换成16进制后为 08 
-        card_type = temp  '增加0后新的数:8
         card_type = card_type
         hotel_id = RegModel.hotel_id '旅店号
         Select Case card_id
-            Case 2, 7
+            Case 2, 4, 7
                 ' ComboBox1.Text is converted to minutes here; for example, 09:58 plus 2 writes
                 ' HHmm as 1000.
                 data = card_type & hotel_id & "0000000100" & Format(DTPTime.Value.AddMinutes(ComboBox1.Text), "yyMMddHHmm") & "000000000000000000CC"

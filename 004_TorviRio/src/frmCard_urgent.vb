@@ -40,7 +40,6 @@ Public Class frmCard_urgent
         Dim temp As Byte
         temp = CByte(card_type)
         card_type = MyHexToStr(temp)  ' 换成16进制后为 08 
-        card_type = temp  '增加0后新的数:8
         card_type = card_type
         hotel_id = RegModel.hotel_id '旅店号
         Dim S_Time1, E_Time1, typeA, typeB, Reseverd As String
@@ -51,12 +50,12 @@ Public Class frmCard_urgent
         typeB = "0000"
         Reseverd = "CC"
         Select Case card_id
-            Case 2, 7
+            Case 2, 4, 7
                 data = card_type & hotel_id & "0000000100" & S_Time1 & E_Time1 & typeA & typeB & Reseverd
             Case 6
                 ' As on the time card, interface 6 gets the sector times four.
                 card_area = card_area * 4
-                ' Interface 6 uses type "06", while interfaces 2 and 7 use "5".
+                ' Interface 6 uses type "06", while interfaces 2, 4 and 7 use "05".
                 card_type = "06"
                 ' Start and end stay as plain yyMMddHHmm here, with no weekday reordering.
                 data = card_type & "02" & hotel_id & "00000000" & S_Time1 & E_Time1 & "0000000000000000000000000000000000000000000000000000000000"

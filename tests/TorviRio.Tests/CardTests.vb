@@ -169,6 +169,22 @@ Public Class CardTests
     End Sub
 
     <Fact>
+    Public Sub TimeAndUrgentCardsKeepTheirTimesOnT5557Mif1AndT555703()
+        For Each encoder In {2S, 4S, 7S}
+            MainModule.SysPara.card_id = encoder
+            File.WriteAllText(Card, "")
+            Dim time As New frmCard_time, urgent As New frmCard_urgent
+            time.Show()
+            Assert.Equal({"时间卡", Format(time.DTPTime.Value.AddMinutes(2), "yyyy-MM-dd HH:mm")}, MakeAndRead(time, time.cmdCard).Where(Function(s, i) i = 0 Or i = 6))
+            ' The urgent card runs from midnight today to 23:59 fifteen days on.
+            Assert.Equal({"应急卡", Format(Today, "yyyy-MM-dd 00:00"), Format(Today.AddDays(15), "yyyy-MM-dd 23:59")}, MakeAndRead(urgent, urgent.cmdCard).Where(Function(s, i) i = 0 Or i >= 6 And i <= 7))
+            time.Close()
+            urgent.Close()
+        Next
+        Assert.Equal({"时间卡 ", "应急卡 ", "时间卡 ", "应急卡 ", "时间卡 ", "应急卡 "}, Records())
+    End Sub
+
+    <Fact>
     Public Sub CardDataFormClearsS50InitsAndReadsS70AndWritesAndReads4150()
         Dim data As New frmCardData
         data.Show()
