@@ -249,6 +249,7 @@ Namespace Jet.OleDb
 
     Public Class OleDbDataAdapter
         Public Property SelectCommand As OleDbCommand
+        Friend Property Builder As OleDbCommandBuilder
 
         Public Function Fill(ByVal dataSet As DataSet) As Integer
             Using lite As New SqliteDataAdapter(SelectCommand.ToSqlite())
@@ -262,12 +263,28 @@ Namespace Jet.OleDb
             End Using
         End Function
 
-        ' With no insert, update or delete command (the code sets none) a changed row fails, as in Jet.
+        ' Without a command builder on the adapter there is no insert, update or delete command, and
+        ' a changed row fails, as in Jet; with one, SQLite's builder makes them from the select.
         Public Function Update(ByVal dataTable As DataTable) As Integer
-            Using lite As New SqliteDataAdapter(SelectCommand.ToSqlite())
+            Using lite As New SqliteDataAdapter(SelectCommand.ToSqlite()), made As New SqliteCommandBuilder(If(Builder Is Nothing, Nothing, lite))
                 Return lite.Update(dataTable)
             End Using
         End Function
+    End Class
+
+    ' Attaches to an adapter until disposed; the adapter's Update then makes its commands.
+    Public Class OleDbCommandBuilder
+        Implements IDisposable
+        Private ReadOnly _adapter As OleDbDataAdapter
+
+        Public Sub New(ByVal adapter As OleDbDataAdapter)
+            _adapter = adapter
+            adapter.Builder = Me
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _adapter.Builder = Nothing
+        End Sub
     End Class
 
     ' Jet's Right(text, n): the last n characters, Null for Null.

@@ -36,3 +36,28 @@ Public Class DataSetSurrogate
         Return ds
     End Function
 End Class
+
+''' <summary>
+''' Lets BinaryFormatter make only what a DataSetSurrogate holds (MyFunctions.ByteToDataSet_BF*):
+''' the surrogate, its lists and arrays, the columns' types and the plain values of the rows. Any
+''' other type in the bytes stops the read.
+''' </summary>
+Friend Class DataSetSurrogateBinder
+    Inherits System.Runtime.Serialization.SerializationBinder
+
+    Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+        Dim t As Type = Type.GetType(typeName & ", " & assemblyName)
+        If Allowed(t) Then Return t
+        Throw New System.Runtime.Serialization.SerializationException("Not part of a DataSetSurrogate: " & typeName)
+    End Function
+
+    Private Shared Function Allowed(ByVal t As Type) As Boolean
+        If t Is Nothing Then Return False
+        If t.IsArray Then Return Allowed(t.GetElementType())
+        If t.IsGenericType AndAlso t.GetGenericTypeDefinition() Is GetType(List(Of )) Then Return Allowed(t.GetGenericArguments()(0))
+        ' UnitySerializationHolder carries a column's Type and DBNull.Value.
+        Return t Is GetType(DataSetSurrogate) OrElse t.IsPrimitive OrElse t.IsEnum OrElse
+            {GetType(Object), GetType(String), GetType(Decimal), GetType(Date), GetType(TimeSpan), GetType(Guid), GetType(DBNull), GetType(Type)}.Contains(t) OrElse
+            t.FullName = "System.UnitySerializationHolder"
+    End Function
+End Class

@@ -187,6 +187,7 @@ Public Class MyAccessHelper
                 Return CMD.ExecuteReader(CommandBehavior.SingleResult)
             End If
         Catch ex As Exception
+            If _mustClose Then CN.Close()
             Return Nothing
         Finally
             '清理
@@ -202,13 +203,17 @@ Public Class MyAccessHelper
     End Sub
     Public Sub Close()
         CN.Close()
+        _mustClose = True
     End Sub
     Public Function UpdateDataTable(ByVal dt As DataTable) As Boolean
         If CN.State <> ConnectionState.Open Then
             CN.Open()
         End If
         Try
-            DA.Update(dt)
+            ' The builder makes the insert, update and delete commands from the select in CMD.
+            Using builder As New OleDbCommandBuilder(DA)
+                DA.Update(dt)
+            End Using
             Return True
         Catch ex As Exception
             Return False

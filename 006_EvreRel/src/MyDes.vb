@@ -118,12 +118,15 @@ Public Class MyDes
         Dim des As New DESCryptoServiceProvider()
 
         Dim fileContent As Byte() = System.IO.File.ReadAllBytes(sourceFile)
-        Using fs As New FileStream(destFile, FileMode.Create, FileAccess.Write)
+        ' Decrypted in memory and written only when that succeeds, so a wrong key or a corrupt file
+        ' leaves the destination (the source itself when decrypting in place) as it was.
+        Using fs As New MemoryStream()
             Try
                 Using cs As New CryptoStream(fs, des.CreateDecryptor(btKey, btIV), CryptoStreamMode.Write)
                     cs.Write(fileContent, 0, fileContent.Length)
                     cs.FlushFinalBlock()
                 End Using
+                File.WriteAllBytes(destFile, fs.ToArray())
             Catch
             Finally
                 fs.Close()

@@ -37,7 +37,7 @@ Public Class MyFunctions
     ''' <remarks></remarks>
     Public Shared Function ConvertNullN(ByVal nValue As Object) As Double
 
-        If IsDBNull(nValue) OrElse nValue Is Nothing Then
+        If IsDBNull(nValue) OrElse nValue Is Nothing OrElse CStr(nValue) = "" Then
             Return 0.0
         Else
             Return CDbl(nValue)
@@ -47,7 +47,7 @@ Public Class MyFunctions
 
 
     ''' <summary>
-    ''' 按键是否是数字，返回True或False
+    ''' 按键是否不合法（非数字），返回True或False，可作KeyPress的e.Handled
     ''' Function Name   : KeyNumber
     ''' </summary>
     ''' <param name="txt"></param>
@@ -81,9 +81,9 @@ Public Class MyFunctions
         End If
 
         If (Key_Ascii < 48 Or Key_Ascii > 57) Then
-            Return False
-        Else
             Return True
+        Else
+            Return False
         End If
 
     End Function
@@ -209,6 +209,7 @@ Public Class MyFunctions
 
             Dim ms As MemoryStream = New MemoryStream(myData)
             Dim binFormat As BinaryFormatter = New BinaryFormatter
+            binFormat.Binder = New DataSetSurrogateBinder
             Dim surrogate As DataSetSurrogate = CType(binFormat.Deserialize(ms), DataSetSurrogate)
             Dim ret As DataSet = surrogate.ConvertToDataSet()
 
@@ -240,6 +241,7 @@ Public Class MyFunctions
 
             Dim ms As MemoryStream = New MemoryStream(myData)
             Dim binFormat As BinaryFormatter = New BinaryFormatter
+            binFormat.Binder = New DataSetSurrogateBinder
 
             Dim z As ZipInputStream = New ZipInputStream(ms)
             z.GetNextEntry()
@@ -378,7 +380,7 @@ Public Class MyFunctions
         Spells = ""
         Word = Trim(Word)
         For c As Integer = 1 To Len(Word)
-            Spells = Spells & SpellHead(CChar(Mid(Word, c, 1)))
+            Spells = Replace(Spells & SpellHead(CChar(Mid(Word, c, 1))), vbNullChar, "")
         Next
     End Function
 

@@ -217,6 +217,7 @@ Public Class MySQLHelper
             End If
 
         Catch ex As Exception
+            If mustClose Then CN.Close()
             Return Nothing
 
         Finally
@@ -237,13 +238,17 @@ Public Class MySQLHelper
 
     Sub Close()
         CN.Close()
+        mustClose = True
     End Sub
 
     Function UpdateDataTable(ByVal dt As DataTable) As Boolean
 
         If Me.CN.State <> ConnectionState.Open Then CN.Open()
         Try
-            DA.Update(dt)
+            ' The builder makes the insert, update and delete commands from the select in CMD.
+            Using builder As New SqlCommandBuilder(DA)
+                DA.Update(dt)
+            End Using
             Return True
         Catch ex As Exception
             Return False
@@ -286,7 +291,7 @@ Public Class MySQLs
             If myData Is Nothing = True Then Return False
             ' Any existing file is deleted before it is written.
             If Dir(sFileName) <> "" Then Kill(sFileName)
-            Dim arr As Long : arr = UBound(myData)
+            Dim arr As Long : arr = myData.Length
             Dim fs As New FileStream(sFileName, FileMode.Create, FileAccess.Write)
             fs.Write(myData, 0, arr)
             fs.Close()
@@ -300,7 +305,7 @@ Public Class MySQLs
         '<<参数说明>>FileToByte(“FileName”)
         Try
             Dim File As FileStream = New FileStream(sFileName, FileMode.OpenOrCreate, FileAccess.Read)
-            Dim ret As Byte() = New Byte(File.Length) {}
+            Dim ret As Byte() = New Byte(File.Length - 1) {}
             File.Read(ret, 0, File.Length)
             File.Close()
             Return ret
@@ -327,7 +332,7 @@ Public Class MySQLs
             Dim ms As New MemoryStream()
             ' RawFormat keeps the image's original encoding instead of converting it.
             myData.Save(ms, myData.RawFormat)
-            Dim r As [Byte]() = ms.GetBuffer()
+            Dim r As [Byte]() = ms.ToArray()
             ms.Close()
             Return r
         Catch ex As Exception

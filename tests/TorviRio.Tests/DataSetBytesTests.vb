@@ -10,8 +10,10 @@ Public Class DataSetBytesTests
         rooms.Columns.Add("r_no", GetType(String))
         rooms.Columns.Add("price", GetType(Decimal))
         rooms.Columns.Add("since", GetType(Date))
-        rooms.Rows.Add("1101", 200D, #1/2/2025 12:30:00 PM#)
-        rooms.Rows.Add("1102", DBNull.Value, DBNull.Value)
+        rooms.Columns.Add("photo", GetType(Byte()))
+        rooms.Columns.Add("is_empty", GetType(Boolean))
+        rooms.Rows.Add("1101", 200D, #1/2/2025 12:30:00 PM#, New Byte() {1, 2}, True)
+        rooms.Rows.Add("1102", DBNull.Value, DBNull.Value, DBNull.Value, False)
         ds.Tables.Add("users").Columns.Add("u_id", GetType(Integer))
         Return ds
     End Function
@@ -50,5 +52,23 @@ Public Class DataSetBytesTests
         ' Each form is read only by its own reader.
         Assert.Null(MyFunctions.ByteToDataSet_BF(MyFunctions.DataSetToByte_BF_ZIP(Sample())))
         Assert.Null(MyFunctions.ByteToDataSet_BF_ZIP(MyFunctions.DataSetToByte_BF(Sample())))
+    End Sub
+
+    <Serializable>
+    Public Class Other
+        Public Shared Made As Integer
+        <Runtime.Serialization.OnDeserialized>
+        Private Sub Done(ByVal context As Runtime.Serialization.StreamingContext)
+            Made += 1
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub BytesOfAnyOtherTypeAreNotMade()
+        Dim ms As New IO.MemoryStream
+        Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(ms, New Other)
+        Other.Made = 0
+        Assert.Null(MyFunctions.ByteToDataSet_BF(ms.ToArray()))
+        Assert.Equal(0, Other.Made)
     End Sub
 End Class
