@@ -20,14 +20,14 @@ Module DLLFunction
 	
 	
 	'T55x7卡读们函数
-	Declare Function T5557_ReadCard Lib "MF_API.dll" (ByVal DeviceAddr As Integer, ByVal keyinfo As IntPtr) As Integer
+	Declare Function T5557_ReadCard Lib "MF_API.dll" (ByVal DeviceAddr As Integer, ByVal keyinfo As Byte()) As Integer
 	'T55x7卡写函数
-	Declare Function T5557_WriteCard Lib "MF_API.dll" (ByVal DeviceAddr As Integer, ByVal keyinfo As IntPtr) As Integer
+	Declare Function T5557_WriteCard Lib "MF_API.dll" (ByVal DeviceAddr As Integer, ByVal keyinfo As Byte()) As Integer
 	
 	'EM4150卡读函数
-	Declare Function EM4150_ReadBlock Lib "MF_API.dll" (ByVal DeviceAddr As Integer, ByVal block As Integer, ByVal keyinfo As IntPtr) As Integer
+	Declare Function EM4150_ReadBlock Lib "MF_API.dll" (ByVal DeviceAddr As Integer, ByVal block As Integer, ByVal keyinfo As Byte()) As Integer
 	'EM4150卡写函数
-	Declare Function EM4150_WriteBlock Lib "MF_API.dll" (ByVal DeviceAddr As Integer, ByVal block As Integer, ByVal keyinfo As IntPtr) As Integer
+	Declare Function EM4150_WriteBlock Lib "MF_API.dll" (ByVal DeviceAddr As Integer, ByVal block As Integer, ByVal keyinfo As Byte()) As Integer
 	
 	'导入端口初始化函数
 	'声明导入指定的动态库中的Windows API函数或其它函数
@@ -42,8 +42,8 @@ Module DLLFunction
 	'蜂鸣器
 	Declare Function RFdv_beep Lib "msrd_mif.dll" Alias "dv_beep" (ByVal commhandle As Integer, ByVal beeps As Integer) As Integer
 	'读取M1卡
-	Declare Function rdkey_mif1 Lib "hotel1.dll" (ByVal commhandle As Integer, ByVal keyinfo As IntPtr) As Integer
+	Declare Function rdkey_mif1 Lib "hotel1.dll" (ByVal commhandle As Integer, ByVal keyinfo As Byte()) As Integer
 	'写M1卡
-	Declare Function wrkey_mif1 Lib "hotel1.dll" (ByVal commhandle As Integer, ByVal keyinfo As IntPtr) As Integer
+	Declare Function wrkey_mif1 Lib "hotel1.dll" (ByVal commhandle As Integer, ByVal keyinfo As Byte()) As Integer
 	
 End Module

@@ -20,13 +20,13 @@ Module DLLMF103
     Declare Function MIF103_SetMachinePassword Lib "MFDLL.dll" Alias "SetMachinePassword" (ByVal pwd As String) As Integer
     '重新设置机器号
     '函数语法：int SetMachineCode(unsigned long Code)
-    Declare Function MIF103_SetMachineCode Lib "MFDLL.dll" Alias "SetMachineCode" (ByVal Code As String) As Integer
+    Declare Function MIF103_SetMachineCode Lib "MFDLL.dll" Alias "SetMachineCode" (ByVal Code As UInteger) As Integer
     '获取机器号
     '函数语法：int GetMachineCode(unsigned long * Code)
-    Declare Function MIF103_GetMachineCode Lib "MFDLL.dll" Alias "GetMachineCode" (ByVal Code As String) As Integer
+    Declare Function MIF103_GetMachineCode Lib "MFDLL.dll" Alias "GetMachineCode" (ByRef Code As UInteger) As Integer
     '检查卡片（取得卡号）
     '函数语法：int GetCardNo（unsigned long * CardNo）
-    Declare Function MIF103_GetCardNo Lib "MFDLL.dll" Alias "GetCardNo" (ByVal CardNo As String) As Integer
+    Declare Function MIF103_GetCardNo Lib "MFDLL.dll" Alias "GetCardNo" (ByRef CardNo As UInteger) As Integer
     '读取数据
     '函数语法：int ReadData（char* CData，char * password，int thesector，int count）
     Declare Function MIF103_ReadData Lib "MFDLL.dll" Alias "ReadData" (ByVal CData As String, ByVal password As String, ByVal thesector As Integer, ByVal count As Integer) As Integer

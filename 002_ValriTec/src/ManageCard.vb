@@ -74,7 +74,7 @@ loopend:
             StringToStruc(KeyData)
             StrucToKeys()
 
-            ireturn = T5557_WriteCard(DeviceAddr, VarPtr(Keys))
+            ireturn = T5557_WriteCard(DeviceAddr, Keys)
             If ireturn <> 0 Then
                 iRetu = 0
             Else
@@ -97,7 +97,7 @@ loopend:
         MyKey.Initialize()
         Try
             If iT5557_OpenComm(PortID) = 0 Then iT5557_CloseComm() : iT5557_ReadCard = "" : Exit Function
-            ireturn = T5557_ReadCard(DeviceAddr, VarPtr(Keys))
+            ireturn = T5557_ReadCard(DeviceAddr, Keys)
             If ireturn <> 0 Then iT5557_CloseComm() : iT5557_ReadCard = "" : Exit Function
             ML_ControlBeep(DeviceAddr, 1)
             KeysToStruc()
@@ -126,14 +126,15 @@ loopend:
         '控制射频电源开
         ML_ControlRF(DeviceAddr, 2)
 
-        iret = EM4150_ReadBlock(DeviceAddr, iAddr, VarPtr(data))
+        iret = EM4150_ReadBlock(DeviceAddr, iAddr, data)
 
         If iret <> 0 Then iT5557_CloseComm() : iT5557_ReadData = "" : Exit Function
         ' The building number is byte 3 of block 3. Block 4 supplies the floor in byte 0 and the
         ' room in byte 1. Val prints each byte as a decimal number.
         HeadData = "楼栋编号:" & Val(data(3))
 
-        iret = EM4150_ReadBlock(DeviceAddr, iAddr + 1, VarPtr(data))
+        iret = EM4150_ReadBlock(DeviceAddr, iAddr + 1, data)
+        If iret <> 0 Then iT5557_CloseComm() : iT5557_ReadData = "" : Exit Function
         HeadData = HeadData + " 楼层编号:" & Val(data(0))
         HeadData = HeadData + " 房间编号:" & Val(data(1))
 
@@ -146,7 +147,7 @@ loopend:
         For iBlock = 5 To 31 Step 2
             If iBlock = 15 Then iBlock = 16
             iData = ""
-            iret = EM4150_ReadBlock(DeviceAddr, iBlock, VarPtr(data))
+            iret = EM4150_ReadBlock(DeviceAddr, iBlock, data)
             ' A failed first block drops the record without adding a line.
             If iret <> 0 Then Continue For
             ' Byte 1 is printed as a decimal number. Byte 0 is formatted as a two-digit hex type
@@ -189,7 +190,8 @@ loopend:
             ' Bytes 2 and 3 of the first block and all four bytes of the second block are printed
             ' as hex pairs, not converted to decimal, as "aa-bb-cc dd:ee:ff".
             iData = iData + "    " + MyHexToStr(data(2)) + "-" + MyHexToStr(data(3))
-            iret = EM4150_ReadBlock(DeviceAddr, iBlock + 1, VarPtr(data))
+            iret = EM4150_ReadBlock(DeviceAddr, iBlock + 1, data)
+            If iret <> 0 Then Continue For
             iData = iData + "-" + MyHexToStr(data(0)) + " " + MyHexToStr(data(1)) + ":" + MyHexToStr(data(2)) + ":" + MyHexToStr(data(3))
 
             HeadData = HeadData + vbCrLf + iData
@@ -215,7 +217,7 @@ loopend:
             iBlock = 15
 
             Dim bytData(3) As Byte
-            ireturn = EM4150_ReadBlock(DeviceAddr, iBlock, VarPtr(bytData))
+            ireturn = EM4150_ReadBlock(DeviceAddr, iBlock, bytData)
 
             If ireturn <> 0 Then
                 iT5557_ReadDataID = 0
@@ -268,7 +270,7 @@ loopend:
                 bytData(3) = CByte(CStr(CardID))
             End If
 
-            ireturn = EM4150_WriteBlock(DeviceAddr, iBlock, VarPtr(bytData))
+            ireturn = EM4150_WriteBlock(DeviceAddr, iBlock, bytData)
 
             If ireturn <> 0 Then
                 iT5557_WriteDataID = 0
@@ -323,7 +325,7 @@ loopend:
             '清空结构体
             StringToStruc(KeyData)
             StrucToKeys()
-            ireturn = wrkey_mif1(DeviceAddr, VarPtr(Keys))
+            ireturn = wrkey_mif1(DeviceAddr, Keys)
             If ireturn <> 0 Then
                 iRetu = 0
             Else
@@ -342,7 +344,7 @@ loopend:
         MyKey.Initialize()
         Try
             If iMIF1_OpenComm(PortID) = 0 Then iMIF1_CloseComm() : iMIF1_ReadCard = "" : Exit Function
-            ireturn = rdkey_mif1(DeviceAddr, VarPtr(Keys))
+            ireturn = rdkey_mif1(DeviceAddr, Keys)
             If ireturn <> 0 Then iMIF1_CloseComm() : iMIF1_ReadCard = "" : Exit Function
             RFdv_beep(DeviceAddr, 1)
             KeysToStruc()
@@ -599,6 +601,7 @@ loopend:
         '二区数据实现
         sector = 16
         ireturn = MIF103_ReadData(strTemp.Value, pwd, sector, 3)
+        If ireturn <> 0 Then iT555703_ReadData = "" : Exit Function
 
         strResult = strTemp.Value
 
@@ -619,6 +622,7 @@ loopend:
 
         sector = 28
         ireturn = MIF103_ReadData(strTemp.Value, pwd, sector, 3)
+        If ireturn <> 0 Then iT555703_ReadData = "" : Exit Function
 
         strResult = strTemp.Value
 
@@ -730,13 +734,15 @@ loopend:
                 For icount = 6 To 31
                     ' Sector n is addressed at block n * 4, and the three blocks read are its
                     ' first three. When the header count is 1 the listing starts at sector 6;
-                    ' otherwise it starts at sector 2.
+                    ' otherwise it starts at sector 2. A sector that fails to read is left out.
                     ireturn = MIF103_ReadData(strTemp.Value, pwd, icount * 4, 3)
+                    If ireturn <> 0 Then Continue For
                     strResult = strResult + vbCrLf + "第" + CStr(icount) + "扇区3块数据：" + GetDataStr(strTemp.Value, 3)
                 Next
             Else
                 For icount = 2 To 31
                     ireturn = MIF103_ReadData(strTemp.Value, pwd, icount * 4, 3)
+                    If ireturn <> 0 Then Continue For
                     strResult = strResult + vbCrLf + "第" + CStr(icount) + "扇区3块数据：" + GetDataStr(strTemp.Value, 3)
                 Next
             End If
@@ -750,6 +756,7 @@ loopend:
             For icount = 32 To 39
                 For iBlock = 0 To 4 '一次读取3个块出来
                     ireturn = MIF103_ReadData(strTemp.Value, pwd, iStartBlo + ((icount - 32) * 16) + (iBlock * 3), 3)
+                    If ireturn <> 0 Then Continue For
                     strResult = strResult + vbCrLf + "第" + CStr(icount) + "扇区" + CStr(iStartBlo + ((icount - 32) * 16) + (iBlock * 3)) + "块数据：" + GetDataStr(strTemp.Value, 3)
                 Next
             Next
@@ -854,17 +861,17 @@ loopend:
 
     ''' <summary>
     ''' "0" means the reader or password step failed, and "" means the card-number read failed. On
-    ''' success the 30-character buffer is trimmed.
+    ''' success the card's number is given in decimal.
     ''' </summary>
     Public Function iMIF103_GetCardNo(ByVal pwd As String) As String
         iMIF103_GetCardNo = ""
         If iMIF103_OpenComm() = 0 Then iMIF103_GetCardNo = "0" : Exit Function
         If MIF103_SetMachinePassword(pwd) <> 0 Then iMIF103_GetCardNo = "0" : Exit Function
-        Dim pStr As String = Space(30)
+        Dim pNo As UInteger
         ' The native return code is held in the function result until the check on the next line.
-        iMIF103_GetCardNo = MIF103_GetCardNo(pStr)
+        iMIF103_GetCardNo = MIF103_GetCardNo(pNo)
 
-        If iMIF103_GetCardNo = 0 Then iMIF103_GetCardNo = pStr.Trim Else iMIF103_GetCardNo = ""
+        If iMIF103_GetCardNo = 0 Then iMIF103_GetCardNo = CStr(pNo) Else iMIF103_GetCardNo = ""
     End Function
 
 #End Region
@@ -915,6 +922,7 @@ loopend:
             iRetu = MeiGao_sele_card(&H2A)
             Dim bytData As New FixedLengthString(192)
             iRetu = MeiGao_mscarddata(bytData.Value)
+            If iRetu <> 0 Then iMeiGao_CloseComm() : iMeiGao_WriteCard = 0 : Exit Function
             strData(0) = Mid(bytData.Value, 1, 100)
             strData(1) = strPart1
             strData(2) = Mid(bytData.Value, 111, 24)
@@ -1034,8 +1042,10 @@ loopend:
             Dim strGW() As String = GWstr.Split(".")
 
             If strIP.Length <> 4 Then
+                Client.Close()
                 Return 0
             ElseIf strGW.Length <> 4 Then
+                Client.Close()
                 Return 0
             End If
             Dim iCount As Short
@@ -1483,7 +1493,7 @@ loopend:
                 Return 0
             End If
 
-            iRetu = sio_cnt_irq(GCommData.Port, AddressOf RxIrq, 1)
+            iRetu = sio_cnt_irq(GCommData.Port, RxIrqHandler, 1)
             If iRetu <> 0 Then
                 sio_close(GCommData.Port)
                 Return 0
@@ -1537,7 +1547,7 @@ loopend:
             End If
 
             '建立CBs的中断服务例程
-            ireturn = sio_cnt_irq(GCommData.Port, AddressOf RxIrq, 1)
+            ireturn = sio_cnt_irq(GCommData.Port, RxIrqHandler, 1)
             If ireturn <> 0 Then
                 sio_close(GCommData.Port)
                 Return ""

@@ -42,6 +42,7 @@ Module PComm
 	''' or the garbage collector may free it.
 	''' </summary>
 	Delegate Sub RxIrqDe(ByVal Port As Integer)
+	Public RxIrqHandler As RxIrqDe = AddressOf RxIrq
 	
 	Public PComm_Result As String
 	Public GCommData As COMMDATA
@@ -132,7 +133,7 @@ Module PComm
 			
 			If rlen > 0 Then
 				ComData(Dta, rlen)
-			ElseIf rlen = 0 Then 
+			Else
 				Exit Do
 			End If
 			

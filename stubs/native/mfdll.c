@@ -93,21 +93,17 @@ int SetMachinePassword(char *pwd)
     return OK;
 }
 
-/* Writes the card's serial number as hex text into CardNo, padded with spaces to the length the
- * caller's buffer had (ManageCard passes Space(30) and trims). */
-int GetCardNo(char *CardNo)
+/* Gives the card's number, the first 8 hex digits of its serial, as the unsigned 32-bit number
+ * CardNo points to (int GetCardNo(unsigned long *CardNo) on the device's 32-bit Windows). */
+int GetCardNo(unsigned int *CardNo)
 {
-    char path[4096];
+    char path[4096], head[9];
     struct card c;
-    size_t room, n;
     int r;
     if (!machine_ready || CardNo == NULL) return FAILED;
     if ((r = open_card(path, sizeof path, &c)) != OK) return r;
-    room = strlen(CardNo);
-    n = strlen(c.serial);
-    if (room < n) return FAILED;
-    memcpy(CardNo, c.serial, n);
-    memset(CardNo + n, ' ', room - n);
+    snprintf(head, sizeof head, "%s", c.serial);
+    *CardNo = (unsigned int)strtoul(head, NULL, 16);
     return OK;
 }
 

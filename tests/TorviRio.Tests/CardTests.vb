@@ -67,6 +67,7 @@ Public Class CardTests
 
     <Fact>
     Public Sub CheckInCardReadsBackAndCheckOutWithCardClearsItAndEndsTheStay()
+        File.WriteAllText(Card, "serial 5A1F03C2" & vbLf)
         Dim psal As New frmPsal
         psal.txtRno.Text = "1101"
         psal.Show()
@@ -88,6 +89,8 @@ Public Class CardTests
         Assert.Null(New BLL.bill_psal_head().SelectByRno("1101"))
         Assert.Equal("空白卡", ReadInTest()(0))
         Assert.Equal({"宾客卡 1101+1201-01", "清除卡 1101"}, Records())
+        ' The encoder gives the card's number (&H5A1F03C2) as a number.
+        Assert.Equal("1511982018", TestDb.Query("select cardno from card_record where cardtype='宾客卡'"))
     End Sub
 
     <Fact>

@@ -26,4 +26,13 @@ Public Class SerialLockTests
             Environment.SetEnvironmentVariable("TORVIRIO_CARD", card)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ReceivingEndsWhenThePortAnswersWithAnError()
+        Dim mc As New ManageCard()
+        ' The test opens and closes port 251; the library's callback then reads from it closed.
+        Assert.Equal(1, mc.iLanLock_Comm_Test(250))
+        Dim rxIrq = GetType(ManageCard).Assembly.GetType("ValriTec.PComm").GetMethod("RxIrq")
+        Assert.True(Threading.Tasks.Task.Run(Sub() rxIrq.Invoke(Nothing, {251})).Wait(5000))
+    End Sub
 End Class
