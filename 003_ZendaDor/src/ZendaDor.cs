@@ -56,9 +56,10 @@ namespace ZendaDor
 
         #region 安全注册控件函数
         /// <summary>
-        /// 注册控件函数需要用到标识符数据
+        /// 注册控件函数需要用到标识符数据：控件只声明初始化安全；能读写门卡，不声明脚本安全，
+        /// 由浏览器的安全区域决定页面能否调用
         /// </summary>
-        private ObjectSafetyOptions m_options = ObjectSafetyOptions.INTERFACESAFE_FOR_UNTRUSTED_CALLER | ObjectSafetyOptions.INTERFACESAFE_FOR_UNTRUSTED_DATA;
+        private ObjectSafetyOptions m_options = ObjectSafetyOptions.INTERFACESAFE_FOR_UNTRUSTED_DATA;
         #endregion
 
 
@@ -237,8 +238,8 @@ namespace ZendaDor
         }
 
         public long SetInterfaceSafetyOptions(ref Guid iid, int dwOptionSetMask, int dwEnabledOptions)
-        {//设置控件的安全选项
-            return 0;
+        {//设置控件的安全选项：m_options 之外的选项不能打开（E_FAIL）
+            return (dwOptionSetMask & dwEnabledOptions & ~(int)m_options) == 0 ? 0 : unchecked((int)0x80004005);
         }
         #endregion
     }

@@ -138,7 +138,7 @@ namespace ZendaDor
     /// <summary>
     /// 安全注册组件接口
     /// </summary>
-    [ComImport, Guid("87D3DDA0-D8E4-4eff-80B3-895B2DA4C8B7"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
+    [ComImport, Guid("CB5BDC81-93C1-11CF-8F20-00805F2CD064"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IObjectSafety
     {
         [PreserveSig]

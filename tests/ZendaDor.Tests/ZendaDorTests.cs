@@ -42,4 +42,15 @@ public class ZendaDorTests
         Assert.Equal(1, zd.iMIF1_WriteCard(1, "02" + record.Substring(2)));
         Assert.Equal("02" + record.Substring(2), zd.iMIF1_ReadCard(1));
     }
+
+    [Fact]
+    public void ControlDoesNotClaimToBeSafeForAnyPagesScript()
+    {
+        ZendaDor.IObjectSafety safety = new ZendaDor.ZendaDor();
+        Guid iid = Guid.Empty;
+        int caller = (int)ZendaDor.ObjectSafetyOptions.INTERFACESAFE_FOR_UNTRUSTED_CALLER, supported, enabled;
+        safety.GetInterfaceSafetyOptions(ref iid, out supported, out enabled);
+        Assert.Equal(0, enabled & caller);
+        Assert.NotEqual(0L, safety.SetInterfaceSafetyOptions(ref iid, caller, caller));
+    }
 }
