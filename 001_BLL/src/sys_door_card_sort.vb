@@ -24,6 +24,7 @@ Public Class sys_door_card_sort
             dr.Close()
             Return IL
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             Throw New Exception(ex.Message)
         End Try
     End Function

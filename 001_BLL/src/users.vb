@@ -24,6 +24,7 @@ Public Class users
             dr.Close()
             Return md
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             Throw New Exception(ex.Message)
         End Try
     End Function
@@ -50,6 +51,7 @@ Public Class users
             dr.Close()
             Return IL
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             Throw New Exception(ex.Message)
         End Try
     End Function
