@@ -403,7 +403,8 @@ Module MainModule
 
                 ' An offset of 0 repeats the card's own floor. A non-zero offset looks up fl_no
                 ' plus that offset, so floor 3 with offset 2 shows floor 5.
-                If Val(tmpcardinfo(23)) = 0 Then
+                ' A floor not found has no second floor either.
+                If Val(tmpcardinfo(23)) = 0 OrElse myfModel Is Nothing Then
                     If myfModel Is Nothing Then
                         returnList.Add("")
                     Else
@@ -445,7 +446,7 @@ Module MainModule
                     returnList.Add(myfModel.fl_desc)
                 End If
 
-                If Val(tmpcardinfo(23)) = 0 Then
+                If Val(tmpcardinfo(23)) = 0 OrElse myfModel Is Nothing Then
                     If myfModel Is Nothing Then
                         returnList.Add("")
                     Else
@@ -1057,7 +1058,7 @@ Module MainModule
 
                             If Not (Rno = "00" And Val(Sbh) = 0 And Val(rnostr) = 0) Then
                                 Dim rmList2 As System.Collections.Generic.IList(Of Model.rooms) = myRBll.SelectALL(" where b_no=" & Sbh & " and fl_no=" & rnostr & " and right(r_no,2)='" & Rno & "'")
-                                If Not (rmList2 Is Nothing) Then
+                                If Not (rmList2 Is Nothing) AndAlso rmList2.Count > 0 Then
                                     If multistr = "" Then
                                         ' Found rooms are joined as "room-suffix" pairs separated
                                         ' by "+", for example "room-01+room-02". This text

@@ -105,6 +105,8 @@ Public Class frmCardData
         pwd = "FFFFFFFFFFFFFFFFFFFFFFFF"
         manageCard1 = New ManageCard
 
+        ' Emptied first, so a read that throws is not taken for the last one's text.
+        txtData.Text = ""
         Try
             Me.Enabled = False
             txtData.Text = manageCard1.iMIF103_ReadS70(pwd)

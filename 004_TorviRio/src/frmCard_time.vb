@@ -6,8 +6,7 @@ Imports EvreRel.MyFunctions
 Public Class frmCard_time
 
     Private Sub frmCard_time_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Set once on load and the picker is disabled, so the card time counts from when the form
-        ' opened, not from the click.
+        ' The picker is disabled; it shows the PC time, taken again at each click.
         DTPTime.Value = Now
         Dim A As Int16
         For A = 0 To 30
@@ -21,6 +20,7 @@ Public Class frmCard_time
         If CanWriteCard() = False Then
             Exit Sub
         End If
+        DTPTime.Value = Now
         Dim sWork As String '操作员
         Dim CardNum As String '卡上已写入的数量
         sWork = MyUser.uname

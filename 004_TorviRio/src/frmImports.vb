@@ -134,15 +134,17 @@ Public Class frmImports
             roomMod_v2.is_hire = False
             roomMod_v2.is_repair = False
 
-            ' Only padded here, e.g. "7" becomes "07".
+            ' Padded and cut as the room types were above, e.g. "7" becomes "07" and "123" "23".
             rno_v2 = mdbread("rs_code")
             Do While Len(rno_v2) < 2
                 rno_v2 = "0" & rno_v2
             Loop
+            rno_v2 = Microsoft.VisualBasic.Right(rno_v2, 2)
             roomMod_v2.rs_no = rno_v2
             roomBLL_v2.Insert(roomMod_v2)
         End While
         mdbread.Close()
+        mdbcn.Close()
         ' Refreshes the main form so it shows the imported data.
         frmMain.FillTree("room_sort")
         frmMain.FillTree("room_building")

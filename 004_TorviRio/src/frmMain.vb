@@ -101,8 +101,8 @@ Public Class frmMain
 
     Public Sub FillRooms()
         ' Tiles are disposed before the panel is cleared, because Controls.Clear only detaches
-        ' them.
-        For Each c As RoomControl.RoomControl In FlowLayoutPanel1.Controls
+        ' them. A disposed tile leaves the panel, so the loop runs over a copy of the list.
+        For Each c As RoomControl.RoomControl In FlowLayoutPanel1.Controls.Cast(Of RoomControl.RoomControl).ToList()
             c.Dispose()
         Next
         FlowLayoutPanel1.Controls.Clear()
@@ -111,48 +111,53 @@ Public Class frmMain
         '获取勾选信息
         Dim where As String = ""
         Dim nodes() As TreeNode = TreeView1.Nodes.Find("room_state", False)
-        ' A checked group node means "all", so it adds no term. Each checked child adds its own
-        ' AND term, so two checked children in one group must both match.
+        ' A checked group node means "all", so it adds no term. The checked children of a group
+        ' are joined with OR into one AND term, so a room matches any one of them.
+        Dim terms As String = ""
         If nodes(0).Checked = False Then
             For Each node As TreeNode In nodes(0).Nodes
                 If node.Checked Then
                     ' State filters on the visible text, and its quotes are doubled. Sort,
                     ' building and floor filter on the key taken from the node name after its
                     ' prefix is stripped.
-                    where = where & " and rss_desc='" & Replace(node.Text, "'", "''") & "'"
+                    terms = terms & " or rss_desc='" & Replace(node.Text, "'", "''") & "'"
                 End If
             Next
         End If
+        If terms <> "" Then where = where & " and (" & Mid(terms, 5) & ")" : terms = ""
         nodes = TreeView1.Nodes.Find("room_sort", False)
         If nodes(0).Checked = False Then
             For Each node As TreeNode In nodes(0).Nodes
                 If node.Checked Then
-                    where = where & " and rs_no='" & Replace(Replace(node.Name, "sort_", "", 1, 1), "'", "''") & "'"
+                    terms = terms & " or rs_no='" & Replace(Replace(node.Name, "sort_", "", 1, 1), "'", "''") & "'"
                 End If
             Next
         End If
+        If terms <> "" Then where = where & " and (" & Mid(terms, 5) & ")" : terms = ""
         nodes = TreeView1.Nodes.Find("room_building", False)
         If nodes(0).Checked = False Then
             For Each node As TreeNode In nodes(0).Nodes
                 If node.Checked Then
-                    ' The building number goes in unquoted. Example: node "building_3" adds " and
-                    ' b_no=3".
-                    where = where & " and b_no=" & Replace(node.Name, "building_", "", 1, 1)
+                    ' The building number goes in unquoted. Example: node "building_3" adds
+                    ' "b_no=3".
+                    terms = terms & " or b_no=" & Replace(node.Name, "building_", "", 1, 1)
                 End If
             Next
         End If
+        If terms <> "" Then where = where & " and (" & Mid(terms, 5) & ")" : terms = ""
         nodes = TreeView1.Nodes.Find("room_floor", False)
         If nodes(0).Checked = False Then
             For Each node As TreeNode In nodes(0).Nodes
                 If node.Checked Then
-                    where = where & " and fl_no=" & Replace(node.Name, "floor_", "", 1, 1)
+                    terms = terms & " or fl_no=" & Replace(node.Name, "floor_", "", 1, 1)
                 End If
             Next
         End If
+        If terms <> "" Then where = where & " and (" & Mid(terms, 5) & ")"
 
         ' Every term starts with " and", so the first match is always the leading one. Example: "
-        ' and b_no=3 and fl_no=2" becomes " where b_no=3 and fl_no=2". With no terms, the where
-        ' string stays empty and all rooms load.
+        ' and (b_no=3) and (fl_no=2)" becomes " where (b_no=3) and (fl_no=2)". With no terms, the
+        ' where string stays empty and all rooms load.
         If where <> "" Then where = Replace(where, "and", "where", 1, 1)
         Dim boll As New BLL.rooms
         Dim infos = boll.SelectALL(where)
@@ -372,7 +377,7 @@ Public Class frmMain
     Private Sub MenuItem_about_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_about.Click
         frmAbout.lbTitle.Text = Me.Text
         frmAbout.ShowDialog()
-        frmReg.Dispose()
+        frmAbout.Dispose()
     End Sub
 
     Private Sub MenuItem_machine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_machine.Click

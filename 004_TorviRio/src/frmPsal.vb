@@ -127,6 +127,10 @@ Public Class frmPsal
             MsgBox("请确定房号！", MsgBoxStyle.Information, "提示")
             Exit Function
         End If
+        If New rooms().SelectOne(txtRno.Text) Is Nothing Then
+            MsgBox("该房间不存在！", MsgBoxStyle.Information, "提示")
+            Exit Function
+        End If
 
         psal = New bill_psal_head
         mod_psal = New Model.bill_psal_head()
@@ -449,8 +453,12 @@ Public Class frmPsal
             Exit Sub
         End If
         ' Reads the card first so txtRno and the other fields describe the room on the card.
-        ' EndRoom then closes that room.
+        ' EndRoom then closes that room. A read that fails (or is refused) leaves txtRno empty:
+        ' the room shown is put back and neither the card nor the room is touched.
+        Dim shownRno As String = txtRno.Text
+        txtRno.Text = ""
         cmdReadCard_Click(cmdReadCard, New System.EventArgs)
+        If txtRno.Text = "" Then txtRno.Text = shownRno : Exit Sub
 
         Dim b1 As String
         Dim d As String

@@ -80,7 +80,7 @@ Public Class frmRooms
         info.r_no = txtRno.Text
         ' Val reads only leading digits, so an empty or non-numeric room number gives 0 and is
         ' refused here.
-        If Val(info.r_no) < 99 Then
+        If Val(info.r_no) < 100 Then
             MsgBox("房间编号至少为三位数！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -170,6 +170,10 @@ Public Class frmRooms
             End If
 
         ElseIf RBdel.Checked Then
+            If DataGridView1.CurrentRow Is Nothing Then
+                MsgBox("请选择要删除的房间！", MsgBoxStyle.Information, "提示")
+                Exit Sub
+            End If
 
             ' Cell 0 is the room number column.
             If MsgBox("确定删除当前房间：" & DataGridView1.CurrentRow.Cells(0).Value & "？！", vbOKCancel + vbQuestion, "提示") = vbCancel Then Exit Sub

@@ -71,20 +71,27 @@ Public Class frmTeamEnd
             Dim bre As New BLL.rooms
             Dim mre As Model.rooms
             Dim rno As String
+            Dim failed As String = ""
             For i As Int16 = 0 To DataSet1.Tables(0).Rows.Count - 1
 
                 rno = DataSet1.Tables(0).Rows(i).Item("r_no")
                 ' A room is marked empty and given its cleaning status only when EndOne succeeds
-                ' for it. Other rooms are left unchanged, but the success message still follows.
+                ' for it. Other rooms are left unchanged and named in the message.
                 If bus_s.EndOne(rno) Then
                     mre = bre.SelectOne(rno)
                     mre.is_empty = True
                     mre.is_clean = SysPara.leave_clean
                     bre.Update(mre)
+                Else
+                    failed = failed & " " & rno
                 End If
             Next
             SelectOK = True
-            MsgBox("团队退房成功！", MsgBoxStyle.Information, "提示")
+            If failed = "" Then
+                MsgBox("团队退房成功！", MsgBoxStyle.Information, "提示")
+            Else
+                MsgBox("以下房间退房失败：" & failed, MsgBoxStyle.Information, "提示")
+            End If
             Me.Close()
         End If
 

@@ -129,7 +129,7 @@ Public Class frmTeams
             Exit Sub
         Else
             Dim dr As DataRow = DataSet1.Tables(0).Rows.Find(txtRno.Text)
-            DataSet1.Tables(0).Rows.Remove(dr)
+            If dr IsNot Nothing Then DataSet1.Tables(0).Rows.Remove(dr)
             DataSet1.AcceptChanges()
         End If
     End Sub
@@ -351,9 +351,13 @@ Public Class frmTeams
         End With
         Dim bll_r As BLL.rooms
         Dim model_r As Model.rooms
+        SaveOK = True
         For i As Int16 = 0 To DataSet1.Tables(0).Rows.Count - 1
             model_h.r_no = DataSet1.Tables(0).Rows(i).Item("r_no")
-            ' Order number is the current time down to the millisecond, 15 digits.
+            ' Order number is the current time down to the millisecond, 15 digits; the loop waits
+            ' for the next millisecond so that no two rooms get the same one.
+            Do While Format(Now, "yyMMddHHmmssfff") = model_h.ono
+            Loop
             model_h.ono = Format(Now, "yyMMddHHmmssfff")
             If bll_h.Insert(model_h) Then
                 '更新房态信息
@@ -362,10 +366,10 @@ Public Class frmTeams
                 model_r.is_empty = False
                 bll_r.Update(model_r)
             Else
+                SaveOK = False
                 MsgBox("房间：" & model_h.r_no & "入住失败！", MsgBoxStyle.Information, "提示")
             End If
         Next
-        SaveOK = True
     End Function
 #End Region
 

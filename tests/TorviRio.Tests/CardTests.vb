@@ -82,6 +82,17 @@ Public Class CardTests
         ' The guest card opens 1101 and, as its second door, 1201 (sub-room 01).
         Assert.Equal({"宾客卡", "3", "1101", "A栋", "一楼", "1201-01", start, leave, ""}, ReadInTest())
 
+        ' Unregistered, the card is not read: neither the card nor the room shown is touched.
+        Dim shown As New frmPsal
+        shown.txtRno.Text = "1101"
+        shown.Show()
+        MainModule.RegSucceed = False
+        Assert.Equal({"确定清除卡片退房？！", "系统未注册或已过期！请联系供应商！"}, MsgBoxes.Answer(Sub() shown.cmdPsalEndWithCard.PerformClick()))
+        MainModule.RegSucceed = True
+        Assert.Equal("1101", shown.txtRno.Text)
+        Assert.NotNull(New BLL.bill_psal_head().SelectByRno("1101"))
+        shown.Close()
+
         Dim out As New frmPsal
         out.Show()
         Assert.Equal({"确定清除卡片退房？！", "清除卡片成功！", "退房成功！"}, MsgBoxes.Answer(Sub() out.cmdPsalEndWithCard.PerformClick()))
@@ -149,8 +160,13 @@ Public Class CardTests
         Assert.Equal("终止卡", MakeAndRead(room, room.cmdCardStop)(0))
         Assert.Equal("封闭卡", MakeAndRead(room, room.cmdCardResume)(0))
         Assert.Equal("常开卡", MakeAndRead(room, room.cmdCardOpen)(0))
-        ' The time card sets the lock's clock: the form's time plus the minutes chosen (2).
-        Assert.Equal({"时间卡", Format(time.DTPTime.Value.AddMinutes(2), "yyyy-MM-dd HH:mm:00")}, MakeAndRead(time, time.cmdCard).Where(Function(s, i) i = 0 Or i = 7))
+        ' The time card sets the lock's clock: the time of the click plus the minutes chosen (2),
+        ' however long the form has been open.
+        time.Show()
+        time.DTPTime.Value = Now.AddHours(-1)
+        Dim timeCard = MakeAndRead(time, time.cmdCard)
+        Assert.InRange(time.DTPTime.Value, Now.AddMinutes(-1), Now)
+        Assert.Equal({"时间卡", Format(time.DTPTime.Value.AddMinutes(2), "yyyy-MM-dd HH:mm:00")}, timeCard.Where(Function(s, i) i = 0 Or i = 7))
         Assert.Equal("总管卡", MakeAndRead(manage, manage.cmdCard)(0))
         floor.Show()
         floor.CBflno1.SelectedIndex = 1
@@ -265,8 +281,10 @@ Public Class CardTests
         Assert.Equal(13, info(Left(guest, 95)).Length)
         Assert.Equal({"非法卡", "654321"}, info(Card103("12", "654321", "01010203")).Where(Function(s, i) i = 0 Or i = 12))
         Assert.Equal("工程卡", info(Card103("59", "654321", ""))(0))
-        ' Extra doors: 1201 sub-room 01, an empty slot, 1102 sub-room 01.
+        ' Extra doors: 1201 sub-room 01, an empty slot, 1102 sub-room 01; a slot whose room is not
+        ' in the database (building 9) is left out.
         Assert.Equal({"宾客卡", "2", "1102", "A栋", "一楼", "1201-01+1102-01", "2025-12-15 18:30", "2025-12-16 12:00"}, info(guest).Take(8))
+        Assert.Equal("1201-01", info(Card103("12", Hotel, "01010203" & "01020101" & "09010201"))(5))
         Assert.Equal({"地址卡", "1102", "子房03"}, info(Card103("09", Hotel, "01010203")).Where(Function(s, i) i = 0 Or i = 2 Or i = 5))
         Assert.Equal("", info(Card103("09", Hotel, "0101020A"))(5))
         Assert.Equal({"", "", ""}, info(Card103("12", Hotel, "09010200")).Skip(2).Take(3))
@@ -288,6 +306,10 @@ Public Class CardTests
         ' The floor card's floor offset: floor 1 with offset 1 reaches floor 2.
         Assert.Equal({"一楼", "二楼"}, info(card48("02", Hotel, "01")).Skip(4).Take(2))
         Assert.Equal({"一楼", "一楼"}, info(card48("02", Hotel, "00")).Skip(4).Take(2))
+        ' A floor or cleaning card for a floor not in the database (9) names no floors.
+        For Each kind In {"02", "03"}
+            Assert.Equal({"", ""}, info(card48(kind, Hotel, "01").Remove(10, 2).Insert(10, "09")).Skip(4).Take(2))
+        Next
         Assert.Equal({Hotel}, info(card48("0D", Hotel, "00")))
         Assert.Equal(Enumerable.Repeat("", 14), CType(MainModule.GetCardInfo(5, card48("01", Hotel, "03")), Object()).Cast(Of String))
     End Sub

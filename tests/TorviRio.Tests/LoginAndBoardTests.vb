@@ -81,6 +81,10 @@ Public Class BoardTests
         tree.Nodes.Find("state_空净房", True)(0).Checked = True
         main.FillRooms()
         Assert.Equal({"1101"}, Tiles(main).Select(Function(t) t.RoomNo))
+        ' Two nodes of one group: a room in either state.
+        tree.Nodes.Find("state_住脏房", True)(0).Checked = True
+        main.FillRooms()
+        Assert.Equal({"1101", "1102"}, Tiles(main).Select(Function(t) t.RoomNo).OrderBy(Function(n) n))
         tree.Nodes.Find("room_state", False)(0).Checked = True
         tree.Nodes.Find("sort_02", True)(0).Checked = True
         main.FillRooms()

@@ -159,10 +159,13 @@ Public Class SetupTests
         TestDb.Exec("insert into room_building values (3,'C''栋'); insert into rooms values ('3101','01',3,1,-1,-1,0,0)")
         Dim f = TorviRio.My.MyProject.Forms.frmRooms
         MsgBoxes.Answer(Sub() f.Show())
+        f.RBdel.Checked = True
         f.CBbnoq.SelectedIndex = 3 ' C'栋
         Assert.Equal("3101", Grid(f.DataGridView1))
         f.CBflnoq.SelectedIndex = 2 ' 二楼
         Assert.Equal("", Grid(f.DataGridView1))
+        ' Delete chosen while rooms were listed, then none are left to pick.
+        Assert.Equal({"请选择要删除的房间！"}, MsgBoxes.Answer(Sub() f.cmdOK.PerformClick()))
         f.CBbnoq.SelectedIndex = 0
         Assert.Equal("1201", Grid(f.DataGridView1))
         f.Close()
@@ -284,14 +287,14 @@ Public Class SetupTests
 
     <Fact>
     Public Sub ImportPadsSortCodesAndKeepsRoomNumbersWithoutCK34()
-        Dim old As String = OldDatabase("('305','F3','7')")
+        Dim old As String = OldDatabase("('305','F3','7'),('306','F3','123')")
         Dim f = TorviRio.My.MyProject.Forms.frmImports
         f.Show()
         f.txtDBpath.Text = old
         f.CK34.Checked = False
         MsgBoxes.Answer(Sub() f.cmdImports.PerformClick(), "OK")
-        ' Sort codes: padded to two digits, then the last two kept; a room's sort code padded only.
+        ' Sort codes, the sorts' and the rooms' alike: padded to two digits, then the last two kept.
         Assert.Equal("05,23", Q("select group_concat(rs_no) from (select rs_no from room_sort order by rs_no)"))
-        Assert.Equal("305:07", Q("select r_no||':'||rs_no from rooms"))
+        Assert.Equal("305:07,306:23", Q("select group_concat(r_no||':'||rs_no) from (select * from rooms order by r_no)"))
     End Sub
 End Class

@@ -83,11 +83,13 @@ Public Class StayTests
         Dim begin, leave As Date
         WhenShown(Of frmPsal)(Sub(f)
                                   f.cmdOK.PerformClick()
+                                  f.txtRno.Text = "9999"
+                                  f.cmdOK.PerformClick()
                                   f.DTPLeaveTime.Value = f.DTPBeginTime.Value.AddHours(-1)
                                   begin = f.DTPBeginTime.Value
                                   leave = f.DTPLeaveTime.Value
                               End Sub)
-        Assert.Equal({"请确定房号！", "保存失败！", "离开日期必须大于入住时间！"}, Run(Sub() main.tool_psal.PerformClick()))
+        Assert.Equal({"请确定房号！", "保存失败！", "该房间不存在！", "保存失败！", "离开日期必须大于入住时间！"}, Run(Sub() main.tool_psal.PerformClick()))
         ' Put back to the next day at sys_parameter.leave_time.
         Assert.Equal(begin.Date.AddDays(1).AddHours(12), leave)
         Assert.Equal(0, CInt(Query("select count(*) from bill_psal_head")))
@@ -173,6 +175,32 @@ Public Class StayTests
         Assert.Equal("1101,1102", Query("select group_concat(r_no) from (select r_no from bill_psal_head where teams='TourA' and is_end=0 order by r_no)"))
         Assert.Equal("住净房", main.FindRoomControl("1101").RoomState)
         Assert.Equal("住净房", main.FindRoomControl("1102").RoomState)
+    End Sub
+
+    <Fact>
+    Public Sub TeamCheckInAndCheckOutNameTheRoomsThatFail()
+        Stay("201", "1101", "TourA")
+        Stay("202", "2101", "TourA")
+        TestDb.Exec("create trigger no_1102 before insert on bill_psal_head when new.r_no='1102' begin select raise(abort,'locked'); end;" &
+                    "create trigger no_2101 before update on bill_psal_head when new.r_no='2101' begin select raise(abort,'locked'); end;")
+        Dim main = Board()
+        WhenShown(Of frmTeams)(Sub(f)
+                                   For Each r_no In {"1102", "1201"}
+                                       f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(r_no, True)(0)
+                                       Invoke(f, "TreeView1_DoubleClick")
+                                   Next
+                                   f.txtTeams.Text = "TourB"
+                                   f.DataGridView1.CurrentCell = f.DataGridView1(0, 0)
+                                   f.cmdOK.PerformClick()
+                               End Sub)
+        Assert.Equal({"确定入住列表中的房间？！", "房间：1102入住失败！", "保存失败！"}, Run(Sub() main.tool_psal_team.PerformClick()))
+        WhenShown(Of frmTeamEnd)(Sub(f)
+                                     f.CBteam.SelectedIndex = 1
+                                     f.cmdOK.PerformClick()
+                                 End Sub)
+        Assert.Equal({"以下房间退房失败： 2101"}, Run(Sub() main.tool_psal_team_end.PerformClick()))
+        Assert.Equal("空脏房", main.FindRoomControl("1101").RoomState)
+        Assert.Equal("住净房", main.FindRoomControl("2101").RoomState)
     End Sub
 
     <Fact>
