@@ -25,12 +25,13 @@ Public Class HelperTests
         Dim file As String = Path.Combine(TestDb.Folder, "secret.bin")
         IO.File.WriteAllText(file, "房间 1101")
         Dim des As New MyDes
+        Dim key As String = des.Key
         des.EncryptFile(file, file & ".des")
         des.Key = "Other123"
         Dim sealed As Byte() = IO.File.ReadAllBytes(file & ".des")
         des.DecryptFile(file & ".des")
         Assert.Equal(sealed, IO.File.ReadAllBytes(file & ".des"))
-        des.Key = des.IV
+        des.Key = key
         des.DecryptFile(file & ".des")
         Assert.Equal("房间 1101", IO.File.ReadAllText(file & ".des"))
     End Sub
