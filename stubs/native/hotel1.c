@@ -1,4 +1,4 @@
-/* Stand-in for hotel1.dll, the MIF1 encoder's card library (002_ValriTec/src/DLLFunction.vb),
+/* Stand-in for hotel1.dll, the MIF1 encoder's card library (ValriTec/DLLFunction.vb),
  * built as libhotel1.so; Mono loads it for `Lib "hotel1.dll"` from the program's folder.
  * Written from its callers in ValriTec (ManageCard.iMIF1_ReadCard, iMIF1_WriteCard), not from the
  * device; the port calls are in msrdmif.c.

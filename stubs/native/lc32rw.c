@@ -1,4 +1,4 @@
-/* Stand-in for LC32RW.dll, the MeiGao card encoder library (002_ValriTec/src/DLLMeiGao.vb), built
+/* Stand-in for LC32RW.dll, the MeiGao card encoder library (ValriTec/DLLMeiGao.vb), built
  * as libLC32RW.so; Mono loads it for `Lib "LC32RW.dll"` from the program's folder.
  * Written from its callers (ManageCard.iMeiGao_*, reached from the ZendaDor control), not from the
  * device.

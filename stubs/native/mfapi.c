@@ -1,4 +1,4 @@
-/* Stand-in for MF_API.dll, the T5557 encoder library (002_ValriTec/src/DLLFunction.vb), built as
+/* Stand-in for MF_API.dll, the T5557 encoder library (ValriTec/DLLFunction.vb), built as
  * libMF_API.so; Mono loads it for `Lib "MF_API.dll"` from the program's folder.
  * Written from its callers in ValriTec (ManageCard.iT5557_*), not from the device.
  *

@@ -1,4 +1,4 @@
-/* Stand-in for MFDLL.dll, the MIF103 / T555703 card encoder library (002_ValriTec/src/DLLMF103.vb),
+/* Stand-in for MFDLL.dll, the MIF103 / T555703 card encoder library (ValriTec/DLLMF103.vb),
  * built as libMFDLL.so; Mono loads it for `Lib "MFDLL.dll"` from the program's folder.
  * Written from its callers in ValriTec (ManageCard.iMIF103_*, iT555703_*), not from the device.
  *

@@ -1,4 +1,4 @@
-/* Stand-in for msrd_mif.dll, the MIF1 encoder's port library (002_ValriTec/src/DLLFunction.vb),
+/* Stand-in for msrd_mif.dll, the MIF1 encoder's port library (ValriTec/DLLFunction.vb),
  * built as libmsrd_mif.so; Mono loads it for `Lib "msrd_mif.dll"` from the program's folder.
  * Written from its callers in ValriTec (ManageCard.iMIF1_*), not from the device; the card calls
  * are in hotel1.c.

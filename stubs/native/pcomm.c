@@ -1,4 +1,4 @@
-/* Stand-in for PComm.dll, the serial port library (002_ValriTec/src/PComm.vb), built as
+/* Stand-in for PComm.dll, the serial port library (ValriTec/PComm.vb), built as
  * libPComm.so; Mono loads it for `Lib "PComm.dll"` from the program's folder. Only what
  * ManageCard.iLanLock_Comm_Test and iLanLock_Comm_ReadData call: sio_open, sio_close, sio_ioctl,
  * sio_flowctrl, sio_DTR, sio_RTS, sio_getbaud, sio_SetWriteTimeouts, sio_cnt_irq, sio_putch,
