@@ -124,13 +124,11 @@ Public Class room_building
     ''' </summary>
     Public Function Del(ByVal b_no As Int16) As Boolean
         Dim MyP(0) As Jet.OleDb.OleDbParameter
-        Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@b_no", OleDbType.SmallInt)
         MyP(0).Value = b_no
         Try
             MyCN.CommandText = "delete from room_building where b_no=@b_no"
-            MyR = MyCN.ExecuteNonQueryP(MyP)
-            Return MyR
+            Return MyCN.ExecuteNonQueryP(MyP)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

@@ -124,13 +124,11 @@ Public Class room_floor
     ''' </summary>
     Public Function Del(ByVal fl_no As Int16) As Boolean
         Dim MyP(0) As Jet.OleDb.OleDbParameter
-        Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@fl_no", OleDbType.SmallInt)
         MyP(0).Value = fl_no
         Try
             MyCN.CommandText = "delete from room_floor where fl_no=@fl_no"
-            MyR = MyCN.ExecuteNonQueryP(MyP)
-            Return MyR
+            Return MyCN.ExecuteNonQueryP(MyP)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

@@ -135,13 +135,11 @@ Public Class room_sort
     ''' </summary>
     Public Function Del(ByVal rs_no As String) As Boolean
         Dim MyP(0) As Jet.OleDb.OleDbParameter
-        Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@rs_no", OleDbType.VarChar)
         MyP(0).Value = rs_no
         Try
             MyCN.CommandText = "delete from room_sort where rs_no=@rs_no"
-            MyR = MyCN.ExecuteNonQueryP(MyP)
-            Return MyR
+            Return MyCN.ExecuteNonQueryP(MyP)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

@@ -166,13 +166,11 @@ Public Class room_state
     ''' </summary>
     Public Function Del(ByVal rss_no As String) As Boolean
         Dim MyP(0) As Jet.OleDb.OleDbParameter
-        Dim MyR As Boolean
         MyP(0) = New OleDbParameter("@rss_no", OleDbType.VarChar)
         MyP(0).Value = rss_no
         Try
             MyCN.CommandText = "delete from room_state where rss_no=@rss_no"
-            MyR = MyCN.ExecuteNonQueryP(MyP)
-            Return MyR
+            Return MyCN.ExecuteNonQueryP(MyP)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

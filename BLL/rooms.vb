@@ -146,14 +146,12 @@ Public Class rooms
     End Function
 
     Public Function Del(ByVal r_no As String) As Boolean
-        Dim Result As Boolean
         Dim ParaArr(0) As OleDbParameter
         ParaArr(0) = New OleDbParameter("@r_no", OleDbType.VarChar)
         ParaArr(0).Value = r_no
         Try
             MyCN.CommandText = "delete from rooms where r_no=@r_no"
-            Result = MyCN.ExecuteNonQueryP(ParaArr)
-            Return Result
+            Return MyCN.ExecuteNonQueryP(ParaArr)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

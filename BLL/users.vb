@@ -107,14 +107,12 @@ Public Class users
     End Function
 
     Public Function Del(ByVal uid As String) As Boolean
-        Dim Result As Boolean
         Dim ParaArr(0) As OleDbParameter
         ParaArr(0) = New OleDbParameter("@uid", OleDbType.VarChar)
         ParaArr(0).Value = uid
         Try
             MyCN.CommandText = "delete from users where uid=@uid"
-            Result = MyCN.ExecuteNonQueryP(ParaArr)
-            Return Result
+            Return MyCN.ExecuteNonQueryP(ParaArr)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try
