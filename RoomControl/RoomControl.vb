@@ -61,7 +61,7 @@ Partial Public Class RoomControl
     ''' clears the icon.
     ''' </summary>
     Public Sub SetPB(ByVal pb As Short, ByVal img As Short)
-        Dim PB2Set As PictureBox = New PictureBox
+        Dim PB2Set As PictureBox
         Select Case pb
             Case 1
                 PB2Set = Me.pb1
