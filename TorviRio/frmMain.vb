@@ -10,10 +10,9 @@ Public Class frmMain
         str_msg &= vbCr & "选择‘否’则备份文件退出，"
         str_msg &= vbCr & "选择‘取消’则不退出。"
 
-        ' AbortRetryIgnore (2) + OkCancel (1) = 3, which is YesNoCancel. Question adds the icon.
         ' Yes exits without a backup, No backs up and then exits, and Cancel keeps the window
         ' open.
-        Select Case MsgBox(str_msg, MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "即时备份")
+        Select Case MsgBox(str_msg, MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "即时备份")
             Case MsgBoxResult.Yes
                 'exit
             Case MsgBoxResult.No
