@@ -42,11 +42,11 @@ Public Class frmLogin
                 Exit Sub
             End If
             If CKpwd.Checked Then
-                SetRegSubKey("software\DradaTia", "uid", SetGetPWD.EncryptData(MyMD.uid))
-                SetRegSubKey("software\DradaTia", "pwd", SetGetPWD.EncryptData(MyMD.pwd))
+                SetRegSubKey(REGSubKey, REGUidKey, SetGetPWD.EncryptData(MyMD.uid))
+                SetRegSubKey(REGSubKey, REGPWDKey, SetGetPWD.EncryptData(MyMD.pwd))
             Else
-                SetRegSubKey("software\DradaTia", "uid", "")
-                SetRegSubKey("software\DradaTia", "pwd", "")
+                SetRegSubKey(REGSubKey, REGUidKey, "")
+                SetRegSubKey(REGSubKey, REGPWDKey, "")
             End If
             MyUser = MyMD
             LoginSucceed = True
@@ -57,15 +57,15 @@ Public Class frmLogin
     End Sub
 
     Private Sub frmLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim strSetAdmin As String = SetGetPWD.DecryptData(GetRegSubKey("software\DradaTia", "setadmin"))
+        Dim strSetAdmin As String = SetGetPWD.DecryptData(GetRegSubKey(REGSubKey, REGSetAdmin))
         If strSetAdmin = "admin" Then
             MyMD = MyCLS.SelectOne("admin")
             MyMD.pwd = "admin"
             MyCLS.Update(MyMD)
-            SetRegSubKey("software\DradaTia", "setadmin", "")
+            SetRegSubKey(REGSubKey, REGSetAdmin, "")
         End If
-        txtUid.Text = SetGetPWD.DecryptData(GetRegSubKey("software\DradaTia", "uid"))
-        txtPWD.Text = SetGetPWD.DecryptData(GetRegSubKey("software\DradaTia", "pwd"))
+        txtUid.Text = SetGetPWD.DecryptData(GetRegSubKey(REGSubKey, REGUidKey))
+        txtPWD.Text = SetGetPWD.DecryptData(GetRegSubKey(REGSubKey, REGPWDKey))
         If Not txtUid.Text = "" Then CKpwd.Checked = True
     End Sub
 End Class
