@@ -222,8 +222,8 @@ Public Class frmPsal
         ' Two characters while the child-room index stays below 10, e.g. "00" for the main room.
         rid2 = "0" & CBChild.SelectedIndex
 
-        ' The card start is one hour before the check-in time. The record at 908 keeps the
-        ' unshifted times.
+        ' The card start is one hour before the check-in time. The card record written after a
+        ' successful write keeps the unshifted times.
         s_time = Format(DTPBeginTime.Value.AddHours(-1), "yyMMddHHmm")
         e_time = Format(DTPLeaveTime.Value, "yyMMddHHmm")
         ct1 = "0000"
@@ -325,8 +325,8 @@ Public Class frmPsal
                 Exit Sub
         End Select
         r = COMWriteCard(sid, cid, d, sec, pwd)
-        ' Writing counts as success only when the result is exactly 1. Clearing at 1047 treats any
-        ' non-zero result as success.
+        ' Writing counts as success only when the result is exactly 1. Clearing in
+        ' cmdPsalEndWithCard_Click treats any non-zero result as success.
         If r = 1 Then
             MsgBox("宾客卡-写卡成功！", MsgBoxStyle.Information, "提示")
             '=1.取得实际卡号 2.记录写卡record下来 3.save入住信息-同时赋值 
@@ -439,9 +439,9 @@ Public Class frmPsal
         End If
 
         Cinfo = GetCardInfo(sid, CardMSG)
-        'cinfo(0)=b_no,cinfo(1)=fl_no,cinfo(2)=room_no,cinfo(3)=g_date,
-        'cinfo(4)=e_time,cinfo(5)=r_no,cinfo(6)=count_no
-        'cinfo(7)=sysdate
+        'cinfo(0)=card type,cinfo(1)=card field,cinfo(2)=r_no,cinfo(3)=b_desc,
+        'cinfo(4)=fl_desc,cinfo(5)=sub-room or extra rooms (room-suffix+...),
+        'cinfo(6),cinfo(7)=dates,last=hotel_id
         txtRno.Text = Cinfo.GetValue(2) '房
         txtRno2.Text = Cinfo.GetValue(5)
 
