@@ -58,16 +58,16 @@ Public Class frmImports
         Dim mdbread As OleDb.OleDbDataReader
         mdbread = mdbcmd.ExecuteReader(CommandBehavior.SingleResult)
 
-        Dim rno As String
+        Dim rsno As String
         While mdbread.Read
-            rno = mdbread("rs_code")
+            rsno = mdbread("rs_code")
             ' Pads the room type code to at least two digits and then keeps the last two, e.g. "5"
             ' becomes "05" and "123" becomes "23".
-            Do While Len(rno) < 2
-                rno = "0" & rno
+            Do While Len(rsno) < 2
+                rsno = "0" & rsno
             Loop
-            rno = Microsoft.VisualBasic.Right(rno, 2)
-            rtypeMOD_v2.rs_no = rno
+            rsno = Microsoft.VisualBasic.Right(rsno, 2)
+            rtypeMOD_v2.rs_no = rsno
             rtypeMOD_v2.rs_desc = mdbread("rs_name")
             rtypeMOD_v2.rs_price = mdbread("rs_price")
             rtypeBLL_v2.Insert(rtypeMOD_v2)
@@ -109,7 +109,7 @@ Public Class frmImports
         ' The join supplies each room's floor id and building code from the old floor table.
         mdbcmd.CommandText = "select a.*,b.f_id,b.a_code from roomno as a left join floor as b on a.f_code=b.f_code"
         mdbread = mdbcmd.ExecuteReader(CommandBehavior.SingleResult)
-        Dim rno_v2 As String
+        Dim rsno_v2 As String
 
         While mdbread.Read
             If Not CK34.Checked Then
@@ -135,12 +135,12 @@ Public Class frmImports
             roomMod_v2.is_repair = False
 
             ' Padded and cut as the room types were above, e.g. "7" becomes "07" and "123" "23".
-            rno_v2 = mdbread("rs_code")
-            Do While Len(rno_v2) < 2
-                rno_v2 = "0" & rno_v2
+            rsno_v2 = mdbread("rs_code")
+            Do While Len(rsno_v2) < 2
+                rsno_v2 = "0" & rsno_v2
             Loop
-            rno_v2 = Microsoft.VisualBasic.Right(rno_v2, 2)
-            roomMod_v2.rs_no = rno_v2
+            rsno_v2 = Microsoft.VisualBasic.Right(rsno_v2, 2)
+            roomMod_v2.rs_no = rsno_v2
             roomBLL_v2.Insert(roomMod_v2)
         End While
         mdbread.Close()
