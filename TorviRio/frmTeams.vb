@@ -272,8 +272,8 @@ Public Class frmTeams
                 Exit Sub
         End Select
         '写入卡片
-        Dim reg As Int16 = COMWriteCard(card_id, com_id, card_msg, sector, pwd)
-        If reg = 1 Then
+        Dim rslt As Int16 = COMWriteCard(card_id, com_id, card_msg, sector, pwd)
+        If rslt = 1 Then
             MsgBox("写卡成功！", MsgBoxStyle.Information, "提示")
             ' The card number is read back after a successful write and used as the record key.
             card_code = COMGetCardNo(card_id, com_id, pwd)
