@@ -718,9 +718,9 @@ Module MainModule
         tmpLongYear = Mid$(tmpLongYear, 1, 2)
         ' The century is expanded as in GetCardInfo. In 2024 the pairs "25","06","30","12","00"
         ' give "2025-06-30 12:00".
-        jsrq = tmpLongYear & Mid$(DataStr, 19, 2) & "-" & Mid$(DataStr, 21, 2) & "-" & Mid$(DataStr, 23, 2) _
+        ksrq = tmpLongYear & Mid$(DataStr, 19, 2) & "-" & Mid$(DataStr, 21, 2) & "-" & Mid$(DataStr, 23, 2) _
             & " " & Mid$(DataStr, 25, 2) & ":" & Mid$(DataStr, 27, 2)
-        ksrq = tmpLongYear & Mid$(DataStr, 29, 2) & "-" & Mid$(DataStr, 31, 2) & "-" & Mid$(DataStr, 33, 2) _
+        jsrq = tmpLongYear & Mid$(DataStr, 29, 2) & "-" & Mid$(DataStr, 31, 2) & "-" & Mid$(DataStr, 33, 2) _
             & " " & Mid$(DataStr, 35, 2) & ":" & Mid$(DataStr, 37, 2)
         kssj = Mid$(DataStr, 11, 2) & ":" & Mid$(DataStr, 13, 2)
         jssj = Mid$(DataStr, 15, 2) & ":" & Mid$(DataStr, 17, 2)
@@ -772,8 +772,8 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(kssj)
                 returnList.Add("")
@@ -785,8 +785,8 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(kssj)
                 returnList.Add("")
@@ -798,8 +798,8 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
@@ -811,8 +811,8 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(kssj)
                 returnList.Add("")
@@ -824,8 +824,8 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(kssj)
                 returnList.Add("")
@@ -837,8 +837,8 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
@@ -886,8 +886,8 @@ Module MainModule
                     returnList.Add("")
                     returnList.Add("")
                 End If
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
                 returnList.Add("")
@@ -900,7 +900,7 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
@@ -912,8 +912,8 @@ Module MainModule
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add("")
                 returnList.Add("")
                 returnList.Add("")
@@ -931,8 +931,8 @@ Module MainModule
                 End If
                 returnList.Add("")
                 returnList.Add("")
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
                 returnList.Add(Sbh)
@@ -976,8 +976,8 @@ Module MainModule
                     End If
                 End If
 
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
                 returnList.Add(Sbh)
@@ -1020,8 +1020,8 @@ Module MainModule
                     End If
                 End If
 
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
                 returnList.Add(Sbh)
@@ -1092,8 +1092,8 @@ Module MainModule
                     returnList.Add("")
                 End If
 
-                returnList.Add(jsrq)
                 returnList.Add(ksrq)
+                returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
                 returnList.Add(Sbh)
