@@ -671,13 +671,13 @@ Module MainModule
         Dim Kind As String
         Dim HotelNo As String
         Dim Rno As String
-        Dim Sbh As String
+        Dim Bno As String
         Dim kssj As String
         Dim jssj As String
         Dim ksrq As String
         Dim jsrq As String
-        Dim rnostr As String
-        Dim sbhstr As String
+        Dim Flno As String
+        Dim ChildNo As String
 
         '判断卡号开头是否正确
         If Len(DataStr) < 96 Then
@@ -708,12 +708,12 @@ Module MainModule
         Rno = MyStrToByte(CardFlag)
         If Len(Rno) = 1 Then Rno = "0" & Rno
         CardFlag = Mid$(DataStr, 43, 2)
-        Sbh = MyStrToByte(CardFlag)
+        Bno = MyStrToByte(CardFlag)
         CardFlag = Mid$(DataStr, 45, 2)
-        rnostr = MyStrToByte(CardFlag)
+        Flno = MyStrToByte(CardFlag)
         CardFlag = Mid$(DataStr, 49, 2)
-        sbhstr = MyStrToByte(CardFlag)
-        If Len(sbhstr) = 1 Then sbhstr = "0" & sbhstr
+        ChildNo = MyStrToByte(CardFlag)
+        If Len(ChildNo) = 1 Then ChildNo = "0" & ChildNo
         Dim tmpLongYear As String = Year(Now)
         tmpLongYear = Mid$(tmpLongYear, 1, 2)
         ' The century is expanded as in GetCardInfo. In 2024 the pairs "25","06","30","12","00"
@@ -863,14 +863,14 @@ Module MainModule
             Case 9
                 returnList.Add("地址卡")
                 returnList.Add(CardBno)
-                Dim rmList As System.Collections.Generic.IList(Of Model.rooms) = myRBll.SelectALL(" where b_no=" & Sbh & " and fl_no=" & rnostr & " and right(r_no,2)='" & Rno & "'")
+                Dim rmList As System.Collections.Generic.IList(Of Model.rooms) = myRBll.SelectALL(" where b_no=" & Bno & " and fl_no=" & Flno & " and right(r_no,2)='" & Rno & "'")
                 If Not (rmList Is Nothing) Then
                     If rmList.Count > 0 Then
                         returnList.Add(rmList(0).r_no)
                         returnList.Add(rmList(0).b_desc)
                         returnList.Add(rmList(0).fl_desc)
-                        If Val(sbhstr) >= 1 And Val(sbhstr) <= 9 Then
-                            returnList.Add("子房" & sbhstr)
+                        If Val(ChildNo) >= 1 And Val(ChildNo) <= 9 Then
+                            returnList.Add("子房" & ChildNo)
                         Else
                             returnList.Add("")
                         End If
@@ -923,7 +923,7 @@ Module MainModule
                 returnList.Add(CardBno)
                 returnList.Add("")
                 Dim mybBll2 As New BLL.room_building
-                Dim mybmodel2 As Model.room_building = mybBll2.SelectOne(Sbh)
+                Dim mybmodel2 As Model.room_building = mybBll2.SelectOne(Bno)
                 If mybmodel2 Is Nothing Then
                     returnList.Add("")
                 Else
@@ -935,15 +935,15 @@ Module MainModule
                 returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
-                returnList.Add(Sbh)
-                returnList.Add(rnostr)
+                returnList.Add(Bno)
+                returnList.Add(Flno)
             Case 15
                 returnList.Add("清洁卡")
                 returnList.Add(CardBno)
                 returnList.Add("")
 
                 mybBll = New BLL.room_building
-                mybmodel = mybBll.SelectOne(Sbh)
+                mybmodel = mybBll.SelectOne(Bno)
                 If mybmodel Is Nothing Then
                     returnList.Add("")
                 Else
@@ -951,7 +951,7 @@ Module MainModule
                 End If
 
                 myfbll = New BLL.room_floor
-                myfModel = myfbll.SelectOne(rnostr)
+                myfModel = myfbll.SelectOne(Flno)
                 If myfModel Is Nothing Then
                     returnList.Add("")
                 Else
@@ -961,7 +961,7 @@ Module MainModule
                 ' The room byte at 47 is compared unpadded with the floor byte at 45. When they
                 ' differ, the fifth entry shows the floor numbered by byte 47.
                 Dim floor_b As String = MyStrToByte(Mid$(DataStr, 47, 2))
-                If floor_b = rnostr Then
+                If floor_b = Flno Then
                     If myfModel Is Nothing Then
                         returnList.Add("")
                     Else
@@ -980,15 +980,15 @@ Module MainModule
                 returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
-                returnList.Add(Sbh)
-                returnList.Add(rnostr)
+                returnList.Add(Bno)
+                returnList.Add(Flno)
             Case 16
                 returnList.Add("楼层卡")
                 returnList.Add(CardBno)
                 returnList.Add("")
 
                 mybBll = New BLL.room_building
-                mybmodel = mybBll.SelectOne(Sbh)
+                mybmodel = mybBll.SelectOne(Bno)
                 If mybmodel Is Nothing Then
                     returnList.Add("")
                 Else
@@ -996,7 +996,7 @@ Module MainModule
                 End If
 
                 myfbll = New BLL.room_floor
-                myfModel = myfbll.SelectOne(rnostr)
+                myfModel = myfbll.SelectOne(Flno)
                 If myfModel Is Nothing Then
                     returnList.Add("")
                 Else
@@ -1005,7 +1005,7 @@ Module MainModule
                 ' Same comparison as the cleaning card: byte 47 against byte 45.
                 Dim floor_t As String = MyStrToByte(Mid$(DataStr, 47, 2))
 
-                If floor_t = rnostr Then
+                If floor_t = Flno Then
                     If myfModel Is Nothing Then
                         returnList.Add("")
                     Else
@@ -1024,12 +1024,12 @@ Module MainModule
                 returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
-                returnList.Add(Sbh)
-                returnList.Add(rnostr)
+                returnList.Add(Bno)
+                returnList.Add(Flno)
             Case 18
                 returnList.Add("宾客卡")
                 returnList.Add(CardBno)
-                Dim rmList As System.Collections.Generic.IList(Of Model.rooms) = myRBll.SelectALL(" where b_no=" & Sbh & " and fl_no=" & rnostr & " and right(r_no,2)='" & Rno & "'")
+                Dim rmList As System.Collections.Generic.IList(Of Model.rooms) = myRBll.SelectALL(" where b_no=" & Bno & " and fl_no=" & Flno & " and right(r_no,2)='" & Rno & "'")
                 If Not (rmList Is Nothing) Then
                     If rmList.Count > 0 Then
                         returnList.Add(rmList(0).r_no)
@@ -1041,7 +1041,7 @@ Module MainModule
                         ' slot holds building at 51+8i, floor at 53+8i, room at 55+8i and suffix
                         ' at 57+8i, so slot 3 ends at position 82.
                         For my_i As Short = 0 To 3
-                            ' The loop reuses Rno, Sbh and rnostr. Afterwards the building and
+                            ' The loop reuses Rno, Bno and Flno. Afterwards the building and
                             ' floor entries hold the last slot's values, not the card's own.
                             Rno = Mid$(DataStr, 55 + my_i * 8, 2)
                             Rno = MyStrToByte(Rno)
@@ -1050,14 +1050,14 @@ Module MainModule
                             Bstr = MyStrToByte(Bstr)
                             If Len(Bstr) = 1 Then Bstr = "0" & Bstr
 
-                            Sbh = Mid$(DataStr, 51 + my_i * 8, 2)
-                            Sbh = MyStrToByte(Sbh)
+                            Bno = Mid$(DataStr, 51 + my_i * 8, 2)
+                            Bno = MyStrToByte(Bno)
 
-                            rnostr = Mid$(DataStr, 53 + my_i * 8, 2)
-                            rnostr = MyStrToByte(rnostr)
+                            Flno = Mid$(DataStr, 53 + my_i * 8, 2)
+                            Flno = MyStrToByte(Flno)
 
-                            If Not (Rno = "00" And Val(Sbh) = 0 And Val(rnostr) = 0) Then
-                                Dim rmList2 As System.Collections.Generic.IList(Of Model.rooms) = myRBll.SelectALL(" where b_no=" & Sbh & " and fl_no=" & rnostr & " and right(r_no,2)='" & Rno & "'")
+                            If Not (Rno = "00" And Val(Bno) = 0 And Val(Flno) = 0) Then
+                                Dim rmList2 As System.Collections.Generic.IList(Of Model.rooms) = myRBll.SelectALL(" where b_no=" & Bno & " and fl_no=" & Flno & " and right(r_no,2)='" & Rno & "'")
                                 If Not (rmList2 Is Nothing) AndAlso rmList2.Count > 0 Then
                                     If multistr = "" Then
                                         ' Found rooms are joined as "room-suffix" pairs separated
@@ -1073,8 +1073,8 @@ Module MainModule
                         If multistr <> "" Then
                             returnList.Add(multistr)
                         Else
-                            If Val(sbhstr) >= 1 And Val(sbhstr) <= 9 Then
-                                returnList.Add("子房" & sbhstr)
+                            If Val(ChildNo) >= 1 And Val(ChildNo) <= 9 Then
+                                returnList.Add("子房" & ChildNo)
                             Else
                                 returnList.Add("")
                             End If
@@ -1096,8 +1096,8 @@ Module MainModule
                 returnList.Add(jsrq)
                 returnList.Add(kssj)
                 returnList.Add(jssj)
-                returnList.Add(Sbh)
-                returnList.Add(rnostr)
+                returnList.Add(Bno)
+                returnList.Add(Flno)
 
             Case 64
                 returnList.Add("数据卡")
