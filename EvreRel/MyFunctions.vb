@@ -443,13 +443,13 @@ Public Class MyFunctions
     End Function
 
 
-    Public Shared Function GetRGBColor(ByVal strRBG As String) As System.Drawing.Color
+    Public Shared Function GetRGBColor(ByVal strRGB As String) As System.Drawing.Color
         Try
-            Dim r As Integer = CInt(Left(strRBG, strRBG.IndexOf(",")))
+            Dim r As Integer = CInt(Left(strRGB, strRGB.IndexOf(",")))
 
-            Dim g As Integer = CInt(Mid(strRBG, strRBG.IndexOf(",") + 2, strRBG.LastIndexOf(",") - strRBG.IndexOf(",") - 1))
+            Dim g As Integer = CInt(Mid(strRGB, strRGB.IndexOf(",") + 2, strRGB.LastIndexOf(",") - strRGB.IndexOf(",") - 1))
 
-            Dim b As Integer = CInt(Mid(strRBG, strRBG.LastIndexOf(",") + 2))
+            Dim b As Integer = CInt(Mid(strRGB, strRGB.LastIndexOf(",") + 2))
             Return Color.FromArgb(r, g, b)
         Catch
             Return Color.White
