@@ -590,13 +590,13 @@ Public Class MyFunctions
     ''' <remarks></remarks>
     Public Shared Function TotalToWavString(ByVal total As Decimal) As String
 
-        Dim yuan As Int16
         Dim bai As Int16
         Dim shi As Int16
+        Dim ge As Int16
         Dim jiao As Int16
         Dim fen As Int16
         Dim voice As String
-        Dim Mile As Int16
+        Dim qian As Int16
 
         voice = ""
 
@@ -607,39 +607,39 @@ Public Class MyFunctions
         End If
 
         total = total * 100
-        Mile = ((total - total Mod 100000) / 100000)
-        total = total - (Mile * 100000)
+        qian = ((total - total Mod 100000) / 100000)
+        total = total - (qian * 100000)
 
-        yuan = ((total - total Mod 10000) / 10000)
-        total = total - (yuan * 10000)
+        bai = ((total - total Mod 10000) / 10000)
+        total = total - (bai * 10000)
 
-        bai = ((total - total Mod 1000) / 1000)
-        total = total - (bai * 1000)
+        shi = ((total - total Mod 1000) / 1000)
+        total = total - (shi * 1000)
 
-        shi = ((total - total Mod 100) / 100)
-        total = total - (shi * 100)
+        ge = ((total - total Mod 100) / 100)
+        total = total - (ge * 100)
 
         jiao = ((total - total Mod 10) / 10)
         total = total - (jiao * 10)
         fen = total
 
-        If Mile <> 0 Then
-            voice = voice & "" & ControlChars.NewLine & "/sound/" & Mile.ToString & ".wav"
+        If qian <> 0 Then
+            voice = voice & "" & ControlChars.NewLine & "/sound/" & qian.ToString & ".wav"
             voice = voice & "" & ControlChars.NewLine & "/sound/qian.wav"
-        End If
-
-        If yuan <> 0 Then
-            voice = voice & "" & ControlChars.NewLine & "/sound/" & yuan.ToString & ".wav"
-            voice = voice & "" & ControlChars.NewLine & "/sound/bai.wav"
         End If
 
         If bai <> 0 Then
             voice = voice & "" & ControlChars.NewLine & "/sound/" & bai.ToString & ".wav"
-            voice = voice & "" & ControlChars.NewLine & "/sound/shi.wav"
+            voice = voice & "" & ControlChars.NewLine & "/sound/bai.wav"
         End If
 
         If shi <> 0 Then
             voice = voice & "" & ControlChars.NewLine & "/sound/" & shi.ToString & ".wav"
+            voice = voice & "" & ControlChars.NewLine & "/sound/shi.wav"
+        End If
+
+        If ge <> 0 Then
+            voice = voice & "" & ControlChars.NewLine & "/sound/" & ge.ToString & ".wav"
         End If
 
         voice = voice & "" & ControlChars.NewLine & "/sound/yuan.wav"
