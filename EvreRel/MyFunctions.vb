@@ -465,7 +465,7 @@ Public Class MyFunctions
             checkSumTotal = 104
             For inputPos = CShort(1) To CShort(input.Length)
                 inputAscii = Asc(input.Substring(inputPos - CShort(1), 1))
-                If CInt(inputAscii) >= 32 Then
+                If inputAscii >= 32 Then
                     checkSumTotal = checkSumTotal + ((inputAscii - 32) * inputPos)
                 Else
                     checkSumTotal = checkSumTotal + ((inputAscii + 64) * inputPos)
