@@ -126,7 +126,7 @@ Public Class MyFunctions
         Dim Cnt As Integer
 
         ' pn is the name of the process
-        ' Kill takes the process Id as a parameter so get their array ordered by Name        
+        ' GetProcessesByName gives every process of that name; those without a main window are killed
         pname = Process.GetProcessesByName(pn)
         For Cnt = 0 To pname.Length - 1 Step 1
             If Not pname(Cnt).HasExited Then
@@ -678,7 +678,7 @@ Public Class MyFunctions
     ''' <summary>
     ''' 格式化DateStr，并返回时间字符串
     ''' </summary>
-    ''' <param name="DateStr">yyyyMMddHHmmss</param>
+    ''' <param name="DateStr">yyMMddHHmm</param>
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function FormatDateStr(ByRef DateStr As String) As String
