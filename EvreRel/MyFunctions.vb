@@ -126,7 +126,7 @@ Public Class MyFunctions
         Dim Cnt As Integer
 
         ' pn is the name of the process
-        ' Kill takes the process Id as a parameter so get their array ordered by Name        
+        ' GetProcessesByName gives every process of that name; those without a main window are killed
         pname = Process.GetProcessesByName(pn)
         For Cnt = 0 To pname.Length - 1 Step 1
             If Not pname(Cnt).HasExited Then
@@ -443,13 +443,13 @@ Public Class MyFunctions
     End Function
 
 
-    Public Shared Function GetRGBColor(ByVal strRBG As String) As System.Drawing.Color
+    Public Shared Function GetRGBColor(ByVal strRGB As String) As System.Drawing.Color
         Try
-            Dim r As Integer = CInt(Left(strRBG, strRBG.IndexOf(",")))
+            Dim r As Integer = CInt(Left(strRGB, strRGB.IndexOf(",")))
 
-            Dim g As Integer = CInt(Mid(strRBG, strRBG.IndexOf(",") + 2, strRBG.LastIndexOf(",") - strRBG.IndexOf(",") - 1))
+            Dim g As Integer = CInt(Mid(strRGB, strRGB.IndexOf(",") + 2, strRGB.LastIndexOf(",") - strRGB.IndexOf(",") - 1))
 
-            Dim b As Integer = CInt(Mid(strRBG, strRBG.LastIndexOf(",") + 2))
+            Dim b As Integer = CInt(Mid(strRGB, strRGB.LastIndexOf(",") + 2))
             Return Color.FromArgb(r, g, b)
         Catch
             Return Color.White
@@ -465,7 +465,7 @@ Public Class MyFunctions
             checkSumTotal = 104
             For inputPos = CShort(1) To CShort(input.Length)
                 inputAscii = Asc(input.Substring(inputPos - CShort(1), 1))
-                If CInt(inputAscii) >= 32 Then
+                If inputAscii >= 32 Then
                     checkSumTotal = checkSumTotal + ((inputAscii - 32) * inputPos)
                 Else
                     checkSumTotal = checkSumTotal + ((inputAscii + 64) * inputPos)
@@ -590,13 +590,13 @@ Public Class MyFunctions
     ''' <remarks></remarks>
     Public Shared Function TotalToWavString(ByVal total As Decimal) As String
 
-        Dim yuan As Int16
         Dim bai As Int16
         Dim shi As Int16
+        Dim ge As Int16
         Dim jiao As Int16
         Dim fen As Int16
         Dim voice As String
-        Dim Mile As Int16
+        Dim qian As Int16
 
         voice = ""
 
@@ -607,39 +607,39 @@ Public Class MyFunctions
         End If
 
         total = total * 100
-        Mile = ((total - total Mod 100000) / 100000)
-        total = total - (Mile * 100000)
+        qian = ((total - total Mod 100000) / 100000)
+        total = total - (qian * 100000)
 
-        yuan = ((total - total Mod 10000) / 10000)
-        total = total - (yuan * 10000)
+        bai = ((total - total Mod 10000) / 10000)
+        total = total - (bai * 10000)
 
-        bai = ((total - total Mod 1000) / 1000)
-        total = total - (bai * 1000)
+        shi = ((total - total Mod 1000) / 1000)
+        total = total - (shi * 1000)
 
-        shi = ((total - total Mod 100) / 100)
-        total = total - (shi * 100)
+        ge = ((total - total Mod 100) / 100)
+        total = total - (ge * 100)
 
         jiao = ((total - total Mod 10) / 10)
         total = total - (jiao * 10)
         fen = total
 
-        If Mile <> 0 Then
-            voice = voice & "" & ControlChars.NewLine & "/sound/" & Mile.ToString & ".wav"
+        If qian <> 0 Then
+            voice = voice & "" & ControlChars.NewLine & "/sound/" & qian.ToString & ".wav"
             voice = voice & "" & ControlChars.NewLine & "/sound/qian.wav"
-        End If
-
-        If yuan <> 0 Then
-            voice = voice & "" & ControlChars.NewLine & "/sound/" & yuan.ToString & ".wav"
-            voice = voice & "" & ControlChars.NewLine & "/sound/bai.wav"
         End If
 
         If bai <> 0 Then
             voice = voice & "" & ControlChars.NewLine & "/sound/" & bai.ToString & ".wav"
-            voice = voice & "" & ControlChars.NewLine & "/sound/shi.wav"
+            voice = voice & "" & ControlChars.NewLine & "/sound/bai.wav"
         End If
 
         If shi <> 0 Then
             voice = voice & "" & ControlChars.NewLine & "/sound/" & shi.ToString & ".wav"
+            voice = voice & "" & ControlChars.NewLine & "/sound/shi.wav"
+        End If
+
+        If ge <> 0 Then
+            voice = voice & "" & ControlChars.NewLine & "/sound/" & ge.ToString & ".wav"
         End If
 
         voice = voice & "" & ControlChars.NewLine & "/sound/yuan.wav"
@@ -678,7 +678,7 @@ Public Class MyFunctions
     ''' <summary>
     ''' 格式化DateStr，并返回时间字符串
     ''' </summary>
-    ''' <param name="DateStr">yyyyMMddHHmmss</param>
+    ''' <param name="DateStr">yyMMddHHmm</param>
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function FormatDateStr(ByRef DateStr As String) As String
