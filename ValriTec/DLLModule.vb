@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Module DDLModule
+Module DLLModule
 	''' <summary>
 	''' A 24-byte record, one byte per Keys element in StrucToKeys order. Each MarshalAs SizeConst
 	''' is the VBFixedArray upper bound plus one, because VBFixedArray(2) means indices 0 to 2.
