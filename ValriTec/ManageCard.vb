@@ -1004,7 +1004,7 @@ loopend:
     ''' error or a closed connection gives "", which every caller treats as failure. Any non-empty
     ''' reply counts as success, whatever it contains.
     ''' </summary>
-    Private Function iLanLock_ReciveMSG(ByRef cliSocket As System.Net.Sockets.Socket) As String
+    Private Function iLanLock_ReceiveMSG(ByRef cliSocket As System.Net.Sockets.Socket) As String
         Dim Str As String
         Dim m As Integer
         Dim arrMsgRec(1024) As Byte
@@ -1017,9 +1017,9 @@ loopend:
             For iCount As Short = 0 To CShort(m - 1)
                 If Str = "" Then Str = Microsoft.VisualBasic.Right("0" & Hex(arrMsgRec(iCount)), 2) Else Str = Str & " " & Microsoft.VisualBasic.Right("0" & Hex(arrMsgRec(iCount)), 2)
             Next
-            iLanLock_ReciveMSG = Str
+            iLanLock_ReceiveMSG = Str
         Catch ex As Exception
-            iLanLock_ReciveMSG = ""
+            iLanLock_ReceiveMSG = ""
         End Try
     End Function
 
@@ -1082,7 +1082,7 @@ loopend:
 
             Client.Send(bytData)
 
-            If iLanLock_ReciveMSG(Client) <> "" Then
+            If iLanLock_ReceiveMSG(Client) <> "" Then
                 ireturn = 1
             Else
                 ireturn = 0
@@ -1120,7 +1120,7 @@ loopend:
 
             Client.Send(bytData)
 
-            If iLanLock_ReciveMSG(Client) <> "" Then
+            If iLanLock_ReceiveMSG(Client) <> "" Then
                 ireturn = 1
             Else
                 ireturn = 0
@@ -1187,7 +1187,7 @@ loopend:
 
             Dim strTemp As String
             Dim strArray() As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
 
             If strTemp = "" Then
 
@@ -1236,7 +1236,7 @@ loopend:
             bytData(5) = bytData(1) Xor bytData(2) Xor bytData(3) Xor bytData(4)
 
             Client.Send(bytData)
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = 0
             Else
@@ -1308,7 +1308,7 @@ loopend:
 
             Client.Send(bytData)
 
-            ireturn = iLanLock_ReciveMSG(Client)
+            ireturn = iLanLock_ReceiveMSG(Client)
             If ireturn <> "" Then
                 ireturn = "1"
             Else
@@ -1361,7 +1361,7 @@ loopend:
 
             Client.Send(bytData)
 
-            ireturn = iLanLock_ReciveMSG(Client)
+            ireturn = iLanLock_ReceiveMSG(Client)
             If ireturn <> "" Then
                 ireturn = "1"
             Else
@@ -1400,7 +1400,7 @@ loopend:
 
             Client.Send(bytData)
 
-            ireturn = iLanLock_ReciveMSG(Client)
+            ireturn = iLanLock_ReceiveMSG(Client)
             If ireturn <> "" Then
                 ireturn = "1"
             Else
@@ -1438,7 +1438,7 @@ loopend:
 
             Client.Send(bytData)
 
-            ireturn = iLanLock_ReciveMSG(Client)
+            ireturn = iLanLock_ReceiveMSG(Client)
             If ireturn <> "" Then
                 ireturn = "1"
             Else
@@ -1636,7 +1636,7 @@ loopend:
             Client.Send(bytData)
             Dim strTemp As String
             Dim strArray() As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
 
             If strTemp = "" Then
 
@@ -1685,7 +1685,7 @@ loopend:
             Client.Send(bytData)
             Dim strTemp As String
             Dim strArray() As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
 
             If strTemp = "" Then
 
@@ -1805,7 +1805,7 @@ loopend:
             bytData(7) = CByte("&H" + Parseletters(7))
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -1848,7 +1848,7 @@ loopend:
 
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -1890,7 +1890,7 @@ loopend:
 
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -1931,7 +1931,7 @@ loopend:
 
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -1971,7 +1971,7 @@ loopend:
 
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -2005,7 +2005,7 @@ loopend:
             bytData(5) = &HA4
 
             Client.Send(bytData)
-            Dim data As String = iLanLock_ReciveMSG(Client)
+            Dim data As String = iLanLock_ReceiveMSG(Client)
             If data = "" Then
                 iLanLock_ReadLockState = ""
             Else
@@ -2036,7 +2036,7 @@ loopend:
             bytData(5) = &HA5
 
             Client.Send(bytData)
-            Dim data As String = iLanLock_ReciveMSG(Client)
+            Dim data As String = iLanLock_ReceiveMSG(Client)
             If data = "" Then
                 ireturn = "0"
             Else
