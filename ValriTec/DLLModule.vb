@@ -120,7 +120,7 @@ Module DLLModule
     Public Const conGuest As Short = 1
     Public Const conWaiter As Short = 2
     Public Const conClear As Short = 3
-    Public Const conMange As Short = 4
+    Public Const conManage As Short = 4
     Public Const conWarn As Short = 5
     ''' <summary>
     ''' StrucToKeys, KeysToStruc, StructToString and StringToStruc share one byte order. Moving a
