@@ -266,11 +266,11 @@ Module DLLModule
     End Function
 
     Public Function VarPtr(ByVal o As Object) As IntPtr
-        Dim hWnd As Runtime.InteropServices.GCHandle
+        Dim PinHandle As Runtime.InteropServices.GCHandle
         Dim Ptr As IntPtr
-        hWnd = Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
-        Ptr = hWnd.AddrOfPinnedObject
-        hWnd.Free()
+        PinHandle = Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
+        Ptr = PinHandle.AddrOfPinnedObject
+        PinHandle.Free()
         VarPtr = Ptr
     End Function
 
