@@ -102,7 +102,7 @@ Module PComm
 	Declare Function sio_SetWriteTimeouts Lib "PComm.dll" (ByVal Port As Integer, ByVal timeouts As Integer) As Integer
 	Declare Function sio_GetWriteTimeouts Lib "PComm.dll" (ByVal Port As Integer, ByRef TotalTimeouts As Integer) As Integer
 	Declare Function sio_SetReadTimeouts Lib "PComm.dll" (ByVal Port As Integer, ByVal TotalTimeouts As Integer, ByVal IntervalTimeouts As Integer) As Integer
-	Declare Function sio_GetReadTimeouts Lib "PComm.dll" (ByVal Port As Integer, ByRef TotalTimeouts As Integer, ByRef InterfalTimeouts As Integer) As Integer
+	Declare Function sio_GetReadTimeouts Lib "PComm.dll" (ByVal Port As Integer, ByRef TotalTimeouts As Integer, ByRef IntervalTimeouts As Integer) As Integer
 	
 	Declare Function sio_FtASCIITx Lib "PComm.dll" (ByVal Port As Integer, ByVal fname As String, ByVal func As Integer, ByVal key As Integer) As Integer
 	Declare Function sio_FtASCIIRx Lib "PComm.dll" (ByVal Port As Integer, ByVal fname As String, ByVal func As Integer, ByVal key As Integer, ByVal sec As Integer) As Integer
