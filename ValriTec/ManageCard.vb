@@ -390,8 +390,8 @@ loopend:
     '写卡
     Public Function iMIF103_WriteCard(ByVal sector As Integer, ByVal pwd As String, ByVal KeyData As String) As Integer
         ' Pads the payload with "0" to 96 characters; longer input is passed on unchanged. The XOR
-        ' and Add transforms run in this order before Struc103ToStr. iMIF103_ReadCard returns the
-        ' raw card string without undoing them.
+        ' and Add checksums are filled in before Struc103ToStr. iMIF103_ReadCard returns the raw
+        ' card string without checking them.
         Dim iRetu As Integer = 0
         Dim ireturn As Integer = 0
         Dim strTemp As String
@@ -1699,8 +1699,8 @@ loopend:
                 Dim iTemp As Long
                 iTemp = CLng("&H" & strArray(3) + strArray(4))
 
-                ' "#0" drops the tenths, so 250 returns "25". Failure returns "0" rather than
-                ' "0.0".
+                ' "#0" rounds to whole degrees, so 250 returns "25" and 255 returns "26". Failure
+                ' returns "0" rather than "0.0".
                 ireturn = Format((iTemp / 10), "#0")
 
                 iLanLock_ReadSetTemp = ireturn
