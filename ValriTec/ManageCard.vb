@@ -1618,7 +1618,6 @@ loopend:
 
         Dim IPadd As New System.Net.IPEndPoint(System.Net.IPAddress.Parse(IPstr), CInt(PortStr))
         Dim Client As New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
-        Dim ireturn As String
         Try
             Client.Connect(IPadd)
             Dim bytData(7) As Byte
@@ -1653,9 +1652,7 @@ loopend:
                 ' throws and returns "0.0", the same value as no reply.
                 iTemp = CLng("&H" & strArray(3) + strArray(4))
 
-                ireturn = Format((iTemp / 10), "#0.0")
-
-                iLanLock_ReadAirTemp = ireturn
+                iLanLock_ReadAirTemp = Format((iTemp / 10), "#0.0")
             End If
             Client.Shutdown(Net.Sockets.SocketShutdown.Both)
             Client.Close()
@@ -1669,7 +1666,6 @@ loopend:
 
         Dim IPadd As New System.Net.IPEndPoint(System.Net.IPAddress.Parse(IPstr), CInt(PortStr))
         Dim Client As New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
-        Dim ireturn As String
         Try
             Client.Connect(IPadd)
             Dim bytData(7) As Byte
@@ -1701,9 +1697,7 @@ loopend:
 
                 ' "#0" rounds to whole degrees, so 250 returns "25" and 255 returns "26". Failure
                 ' returns "0" rather than "0.0".
-                ireturn = Format((iTemp / 10), "#0")
-
-                iLanLock_ReadSetTemp = ireturn
+                iLanLock_ReadSetTemp = Format((iTemp / 10), "#0")
             End If
             Client.Shutdown(Net.Sockets.SocketShutdown.Both)
             Client.Close()
