@@ -1484,7 +1484,7 @@ loopend:
 
             Dim iRetu As Integer
             iRetu = sio_open(GCommData.Port)
-            If iRetu <> 0 Then
+            If iRetu <> SIO_OK Then
                 sio_close(GCommData.Port)
                 Return 0
             End If
@@ -1494,7 +1494,7 @@ loopend:
             End If
 
             iRetu = sio_cnt_irq(GCommData.Port, RxIrqHandler, 1)
-            If iRetu <> 0 Then
+            If iRetu <> SIO_OK Then
                 sio_close(GCommData.Port)
                 Return 0
             End If
@@ -1536,7 +1536,7 @@ loopend:
 
             ireturn = sio_open(GCommData.Port)
 
-            If ireturn <> 0 Then
+            If ireturn <> SIO_OK Then
                 sio_close(GCommData.Port)
                 Return ""
             End If
@@ -1548,7 +1548,7 @@ loopend:
 
             '建立CBs的中断服务例程
             ireturn = sio_cnt_irq(GCommData.Port, RxIrqHandler, 1)
-            If ireturn <> 0 Then
+            If ireturn <> SIO_OK Then
                 sio_close(GCommData.Port)
                 Return ""
             End If
