@@ -390,8 +390,8 @@ loopend:
     '写卡
     Public Function iMIF103_WriteCard(ByVal sector As Integer, ByVal pwd As String, ByVal KeyData As String) As Integer
         ' Pads the payload with "0" to 96 characters; longer input is passed on unchanged. The XOR
-        ' and Add transforms run in this order before Struc103ToStr. iMIF103_ReadCard returns the
-        ' raw card string without undoing them.
+        ' and Add checksums are filled in before Struc103ToStr. iMIF103_ReadCard returns the raw
+        ' card string without checking them.
         Dim iRetu As Integer = 0
         Dim ireturn As Integer = 0
         Dim strTemp As String
@@ -1004,7 +1004,7 @@ loopend:
     ''' error or a closed connection gives "", which every caller treats as failure. Any non-empty
     ''' reply counts as success, whatever it contains.
     ''' </summary>
-    Private Function iLanLock_ReciveMSG(ByRef cliSocket As System.Net.Sockets.Socket) As String
+    Private Function iLanLock_ReceiveMSG(ByRef cliSocket As System.Net.Sockets.Socket) As String
         Dim Str As String
         Dim m As Integer
         Dim arrMsgRec(1024) As Byte
@@ -1017,9 +1017,9 @@ loopend:
             For iCount As Short = 0 To CShort(m - 1)
                 If Str = "" Then Str = Microsoft.VisualBasic.Right("0" & Hex(arrMsgRec(iCount)), 2) Else Str = Str & " " & Microsoft.VisualBasic.Right("0" & Hex(arrMsgRec(iCount)), 2)
             Next
-            iLanLock_ReciveMSG = Str
+            iLanLock_ReceiveMSG = Str
         Catch ex As Exception
-            iLanLock_ReciveMSG = ""
+            iLanLock_ReceiveMSG = ""
         End Try
     End Function
 
@@ -1082,7 +1082,7 @@ loopend:
 
             Client.Send(bytData)
 
-            If iLanLock_ReciveMSG(Client) <> "" Then
+            If iLanLock_ReceiveMSG(Client) <> "" Then
                 ireturn = 1
             Else
                 ireturn = 0
@@ -1120,7 +1120,7 @@ loopend:
 
             Client.Send(bytData)
 
-            If iLanLock_ReciveMSG(Client) <> "" Then
+            If iLanLock_ReceiveMSG(Client) <> "" Then
                 ireturn = 1
             Else
                 ireturn = 0
@@ -1187,7 +1187,7 @@ loopend:
 
             Dim strTemp As String
             Dim strArray() As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
 
             If strTemp = "" Then
 
@@ -1236,7 +1236,7 @@ loopend:
             bytData(5) = bytData(1) Xor bytData(2) Xor bytData(3) Xor bytData(4)
 
             Client.Send(bytData)
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = 0
             Else
@@ -1308,7 +1308,7 @@ loopend:
 
             Client.Send(bytData)
 
-            ireturn = iLanLock_ReciveMSG(Client)
+            ireturn = iLanLock_ReceiveMSG(Client)
             If ireturn <> "" Then
                 ireturn = "1"
             Else
@@ -1361,7 +1361,7 @@ loopend:
 
             Client.Send(bytData)
 
-            ireturn = iLanLock_ReciveMSG(Client)
+            ireturn = iLanLock_ReceiveMSG(Client)
             If ireturn <> "" Then
                 ireturn = "1"
             Else
@@ -1400,7 +1400,7 @@ loopend:
 
             Client.Send(bytData)
 
-            ireturn = iLanLock_ReciveMSG(Client)
+            ireturn = iLanLock_ReceiveMSG(Client)
             If ireturn <> "" Then
                 ireturn = "1"
             Else
@@ -1438,7 +1438,7 @@ loopend:
 
             Client.Send(bytData)
 
-            ireturn = iLanLock_ReciveMSG(Client)
+            ireturn = iLanLock_ReceiveMSG(Client)
             If ireturn <> "" Then
                 ireturn = "1"
             Else
@@ -1484,7 +1484,7 @@ loopend:
 
             Dim iRetu As Integer
             iRetu = sio_open(GCommData.Port)
-            If iRetu <> 0 Then
+            If iRetu <> SIO_OK Then
                 sio_close(GCommData.Port)
                 Return 0
             End If
@@ -1494,7 +1494,7 @@ loopend:
             End If
 
             iRetu = sio_cnt_irq(GCommData.Port, RxIrqHandler, 1)
-            If iRetu <> 0 Then
+            If iRetu <> SIO_OK Then
                 sio_close(GCommData.Port)
                 Return 0
             End If
@@ -1536,7 +1536,7 @@ loopend:
 
             ireturn = sio_open(GCommData.Port)
 
-            If ireturn <> 0 Then
+            If ireturn <> SIO_OK Then
                 sio_close(GCommData.Port)
                 Return ""
             End If
@@ -1548,7 +1548,7 @@ loopend:
 
             '建立CBs的中断服务例程
             ireturn = sio_cnt_irq(GCommData.Port, RxIrqHandler, 1)
-            If ireturn <> 0 Then
+            If ireturn <> SIO_OK Then
                 sio_close(GCommData.Port)
                 Return ""
             End If
@@ -1618,7 +1618,6 @@ loopend:
 
         Dim IPadd As New System.Net.IPEndPoint(System.Net.IPAddress.Parse(IPstr), CInt(PortStr))
         Dim Client As New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
-        Dim ireturn As String
         Try
             Client.Connect(IPadd)
             Dim bytData(7) As Byte
@@ -1636,7 +1635,7 @@ loopend:
             Client.Send(bytData)
             Dim strTemp As String
             Dim strArray() As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
 
             If strTemp = "" Then
 
@@ -1653,9 +1652,7 @@ loopend:
                 ' throws and returns "0.0", the same value as no reply.
                 iTemp = CLng("&H" & strArray(3) + strArray(4))
 
-                ireturn = Format((iTemp / 10), "#0.0")
-
-                iLanLock_ReadAirTemp = ireturn
+                iLanLock_ReadAirTemp = Format((iTemp / 10), "#0.0")
             End If
             Client.Shutdown(Net.Sockets.SocketShutdown.Both)
             Client.Close()
@@ -1669,7 +1666,6 @@ loopend:
 
         Dim IPadd As New System.Net.IPEndPoint(System.Net.IPAddress.Parse(IPstr), CInt(PortStr))
         Dim Client As New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
-        Dim ireturn As String
         Try
             Client.Connect(IPadd)
             Dim bytData(7) As Byte
@@ -1685,7 +1681,7 @@ loopend:
             Client.Send(bytData)
             Dim strTemp As String
             Dim strArray() As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
 
             If strTemp = "" Then
 
@@ -1699,11 +1695,9 @@ loopend:
                 Dim iTemp As Long
                 iTemp = CLng("&H" & strArray(3) + strArray(4))
 
-                ' "#0" drops the tenths, so 250 returns "25". Failure returns "0" rather than
-                ' "0.0".
-                ireturn = Format((iTemp / 10), "#0")
-
-                iLanLock_ReadSetTemp = ireturn
+                ' "#0" rounds to whole degrees, so 250 returns "25" and 255 returns "26". Failure
+                ' returns "0" rather than "0.0".
+                iLanLock_ReadSetTemp = Format((iTemp / 10), "#0")
             End If
             Client.Shutdown(Net.Sockets.SocketShutdown.Both)
             Client.Close()
@@ -1805,7 +1799,7 @@ loopend:
             bytData(7) = CByte("&H" + Parseletters(7))
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -1848,7 +1842,7 @@ loopend:
 
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -1890,7 +1884,7 @@ loopend:
 
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -1931,7 +1925,7 @@ loopend:
 
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -1971,7 +1965,7 @@ loopend:
 
             Client.Send(bytData)
             Dim strTemp As String
-            strTemp = iLanLock_ReciveMSG(Client)
+            strTemp = iLanLock_ReceiveMSG(Client)
             If strTemp = "" Then
                 ireturn = "0"
             Else
@@ -2005,7 +1999,7 @@ loopend:
             bytData(5) = &HA4
 
             Client.Send(bytData)
-            Dim data As String = iLanLock_ReciveMSG(Client)
+            Dim data As String = iLanLock_ReceiveMSG(Client)
             If data = "" Then
                 iLanLock_ReadLockState = ""
             Else
@@ -2036,7 +2030,7 @@ loopend:
             bytData(5) = &HA5
 
             Client.Send(bytData)
-            Dim data As String = iLanLock_ReciveMSG(Client)
+            Dim data As String = iLanLock_ReceiveMSG(Client)
             If data = "" Then
                 ireturn = "0"
             Else

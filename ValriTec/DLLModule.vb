@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Module DDLModule
+Module DLLModule
 	''' <summary>
 	''' A 24-byte record, one byte per Keys element in StrucToKeys order. Each MarshalAs SizeConst
 	''' is the VBFixedArray upper bound plus one, because VBFixedArray(2) means indices 0 to 2.
@@ -120,7 +120,7 @@ Module DDLModule
     Public Const conGuest As Short = 1
     Public Const conWaiter As Short = 2
     Public Const conClear As Short = 3
-    Public Const conMange As Short = 4
+    Public Const conManage As Short = 4
     Public Const conWarn As Short = 5
     ''' <summary>
     ''' StrucToKeys, KeysToStruc, StructToString and StringToStruc share one byte order. Moving a
@@ -266,11 +266,11 @@ Module DDLModule
     End Function
 
     Public Function VarPtr(ByVal o As Object) As IntPtr
-        Dim hWnd As Runtime.InteropServices.GCHandle
+        Dim PinHandle As Runtime.InteropServices.GCHandle
         Dim Ptr As IntPtr
-        hWnd = Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
-        Ptr = hWnd.AddrOfPinnedObject
-        hWnd.Free()
+        PinHandle = Runtime.InteropServices.GCHandle.Alloc(o, Runtime.InteropServices.GCHandleType.Pinned)
+        Ptr = PinHandle.AddrOfPinnedObject
+        PinHandle.Free()
         VarPtr = Ptr
     End Function
 
