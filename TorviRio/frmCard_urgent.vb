@@ -79,7 +79,7 @@ Public Class frmCard_urgent
     End Sub
 
 
-    Private Sub frmCard_manage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCard_urgent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' By default the card runs from midnight today to 23:59 fifteen days later.
         DTPSTime.Value = Today
         DTPETime.Value = Format(Today.AddDays(15), "yyyy-MM-dd 23:59:59")

@@ -4,7 +4,7 @@ Public Class frmRoomSort
 
     Private bus As New BLL.room_sort
 
-    Private Sub frmFloor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmRoomSort_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         bus.SelectALL(Me.DataSet1.Tables(0))
     End Sub
 

@@ -2,7 +2,7 @@ Imports BLL
 Imports EvreRel
 Public Class frmRoomState
     Private bus As New room_state
-    Private Sub frmFloor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRoomState_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bus.SelectALL(DataSet1.Tables(0))
         SetGridColor()
     End Sub

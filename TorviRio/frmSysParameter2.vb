@@ -5,7 +5,7 @@ Public Class frmSysParameter2
     Dim bus As New BLL.sys_parameter
     Dim info As New Model.sys_parameter
 
-    Private Sub frmSysParameter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSysParameter2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         info = bus.SelectOne
         Me.NUDhour.Value = DatePart(DateInterval.Hour, info.leave_time)
         Me.NUDminute.Value = DatePart(DateInterval.Minute, info.leave_time)

@@ -1,7 +1,7 @@
 Imports Model
 Public Class frmUsers
     Dim bus As New BLL.users()
-    Private Sub frmBuilding_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmUsers_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bus.SelectALL(DataSet1.Tables(0))
     End Sub
 
