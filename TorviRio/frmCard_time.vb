@@ -50,7 +50,6 @@ Public Class frmCard_time
         Dim temp As Byte
         temp = CByte(card_type)
         card_type = MyHexToStr(temp)  ' 换成16进制后为 08 
-        card_type = card_type
         hotel_id = RegModel.hotel_id '旅店号
         Select Case card_id
             Case 2, 4, 7
