@@ -99,12 +99,9 @@ Public Class frmCard_time
         ' A Sunday-first week gives 1 to 7, padded to two digits.
         wk = "0" & DatePart(DateInterval.Weekday, tm, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
         tmS = "00" & Mid(sTime, 9, 2) & Mid(sTime, 7, 2) & Mid(sTime, 5, 2) & wk & Mid(sTime, 3, 2) & Mid(sTime, 1, 2)
-        tm_s = tmS
-        Return (tm_s)
+        Return (tmS)
     End Function
     Public Function GetTimeStr() As String
-        Dim tm_s As String
-        tm_s = Format(Now, "yyMMddHHmm")
-        Return (tm_s)
+        Return Format(Now, "yyMMddHHmm")
     End Function
 End Class
