@@ -41,16 +41,16 @@ Public Class frmCard_urgent
         temp = CByte(card_type)
         card_type = MyHexToStr(temp)  ' 换成16进制后为 08 
         hotel_id = RegModel.hotel_id '旅店号
-        Dim S_Time1, E_Time1, typeA, typeB, Reseverd As String
+        Dim S_Time1, E_Time1, typeA, typeB, Reserved As String
         ' Both times keep only minutes, so an end of 23:59:59 is written as 2359.
         S_Time1 = Format(DTPSTime.Value, "yyMMddHHmm")
         E_Time1 = Format(DTPETime.Value, "yyMMddHHmm")
         typeA = "0000"
         typeB = "0000"
-        Reseverd = "CC"
+        Reserved = "CC"
         Select Case card_id
             Case 2, 4, 7
-                data = card_type & hotel_id & "0000000100" & S_Time1 & E_Time1 & typeA & typeB & Reseverd
+                data = card_type & hotel_id & "0000000100" & S_Time1 & E_Time1 & typeA & typeB & Reserved
             Case 6
                 ' As on the time card, interface 6 gets the sector times four.
                 card_area = card_area * 4
