@@ -39,7 +39,7 @@ Public Class frmCard_urgent
 
         Dim temp As Byte
         temp = CByte(card_type)
-        card_type = MyHexToStr(temp)  ' 换成16进制后为 08 
+        card_type = MyHexToStr(temp)  ' 换成16进制后为 05 
         hotel_id = RegModel.hotel_id '旅店号
         Dim S_Time1, E_Time1, typeA, typeB, Reserved As String
         ' Both times keep only minutes, so an end of 23:59:59 is written as 2359.
