@@ -60,7 +60,7 @@ Public Class frmCard_floor
         ' picked in CBflno1.
         bytCB = CType(oRooms.FloorLastIndex(CType(CBbno.SelectedValue, Short), CType(CBflno0.SelectedValue, Short)), Byte)
         fl_end = MyFunctions.MyHexToStr(bytCB)
-        Select Case CType(card_id, Short)
+        Select Case card_id
             Case Is = 2, Is = 7 'iCard360
                 sno = cardtype & hoID & bno & fl_start & "00" & fl_end & "00" & DTPSD & DTPED & DTPST & DTPET & room_num
             Case Is = 4
