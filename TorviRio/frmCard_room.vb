@@ -104,7 +104,7 @@ Public Class frmCard_room
         ' The writer check runs before any room lookup or card data is built.
         If Not CanWriteCard() Then Exit Sub
         If txtRno.Text = "" Then
-            MsgBox("请选择房间！", 64, "提示")
+            MsgBox("请选择房间！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
 
@@ -156,19 +156,19 @@ Public Class frmCard_room
                 ci = card_type & "02" & hotel_id & "00000000" & begin_date & "00000000000000" & b_no & fl_no & room_no & child_id & "0000000000000000000000000000000000000000000000"
 
             Case Else
-                MsgBox("未知接口，无法继续！", 64, "提示")
+                MsgBox("未知接口，无法继续！", MsgBoxStyle.Information, "提示")
                 Exit Sub
         End Select
         rcode = COMWriteCard(card_id, com_id, ci, sector, pwd)
         If rcode = 1 Then
-            MsgBox("地址卡-写卡成功！", 64, "提示")
+            MsgBox("地址卡-写卡成功！", MsgBoxStyle.Information, "提示")
             Dim uid As String = COMGetCardNo(card_id, com_id, pwd)
             ' The card number is read only after a successful write, and Val turns the sub-room
             ' field back into a number ("03" gives 3). Only the address card records a sub-room;
             ' the other card kinds record 0.
             CardRecord(uid, MyUser.uname, "地址卡", info.r_no, uno, "", info.b_no, info.fl_no, Val(child_id))
         Else
-            MsgBox("写卡失败！", 64, "提示")
+            MsgBox("写卡失败！", MsgBoxStyle.Information, "提示")
         End If
 
     End Sub
@@ -214,16 +214,16 @@ Public Class frmCard_room
                 card_type = "02"
                 ci = card_type & "02" & hotel_id & "00000000" & begin_date & end_date & "0000000000000000000000000000000000000000000000000000000000"
             Case Else
-                MsgBox("未知接口，无法继续！", 64, "提示")
+                MsgBox("未知接口，无法继续！", MsgBoxStyle.Information, "提示")
                 Exit Sub
         End Select
         rcode = COMWriteCard(card_id, com_id, ci, sector, pwd)
         If rcode = 1 Then
-            MsgBox("终止卡-写卡成功！", 64, "提示")
+            MsgBox("终止卡-写卡成功！", MsgBoxStyle.Information, "提示")
             Dim uid As String = COMGetCardNo(card_id, com_id, pwd)
             CardRecord(uid, MyUser.uname, "终止卡", info.r_no, uno, "", info.b_no, info.fl_no, 0)
         Else
-            MsgBox("写卡失败！", 64, "提示")
+            MsgBox("写卡失败！", MsgBoxStyle.Information, "提示")
         End If
     End Sub
 
@@ -270,7 +270,7 @@ Public Class frmCard_room
                 card_type = "01"
                 ci = card_type & "02" & hotel_id & term_cnt & custom_no & begin_date & end_date & "0000000000000000000000000000000000000000000000000000000000"
             Case Else
-                MsgBox("未知接口，无法继续！", 64, "提示")
+                MsgBox("未知接口，无法继续！", MsgBoxStyle.Information, "提示")
                 Exit Sub
         End Select
 
@@ -286,11 +286,11 @@ Public Class frmCard_room
                 Case Else
                     strcardname = "未知卡"
             End Select
-            MsgBox(strcardname & "-写卡成功！", 64, "提示")
+            MsgBox(strcardname & "-写卡成功！", MsgBoxStyle.Information, "提示")
             Dim uid As String = COMGetCardNo(card_id, com_id, pwd)
             CardRecord(uid, MyUser.uname, strcardname, info.r_no, uno, "", info.b_no, info.fl_no, 0)
         Else
-            MsgBox("写卡失败！", 64, "提示")
+            MsgBox("写卡失败！", MsgBoxStyle.Information, "提示")
         End If
     End Sub
 
@@ -337,16 +337,16 @@ Public Class frmCard_room
                 card_type = "05"
                 ci = card_type & "02" & hotel_id & custom_no & term_cnt & begin_date & end_date & "0000000000000000000000000000000000000000000000000000000000"
             Case Else
-                MsgBox("未知接口，无法继续！", 64, "提示")
+                MsgBox("未知接口，无法继续！", MsgBoxStyle.Information, "提示")
                 Exit Sub
         End Select
         rcode = COMWriteCard(card_id, com_id, ci, sector, pwd)
         If rcode = 1 Then
-            MsgBox("常开卡-写卡成功！", 64, "提示")
+            MsgBox("常开卡-写卡成功！", MsgBoxStyle.Information, "提示")
             Dim uid As String = COMGetCardNo(card_id, com_id, pwd)
             CardRecord(uid, MyUser.uname, "常开卡", info.r_no, uno, "", info.b_no, info.fl_no, 0)
         Else
-            MsgBox("写卡失败！", 64, "提示")
+            MsgBox("写卡失败！", MsgBoxStyle.Information, "提示")
         End If
     End Sub
 
