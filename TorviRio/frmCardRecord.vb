@@ -125,9 +125,9 @@ Public Class frmCardRecord
         '写卡
         Dim operator_user As String = MyUser.uname                        '操作员
         Dim result As Short = 0
-        Dim lockcom_id As Short = SysPara.card_id
-        Dim b_no As Short = SysPara.com_id                                '发卡器号
-        Dim fl_no As Short = SysPara.sector                               '锁扇区
+        Dim card_id As Short = SysPara.card_id
+        Dim com_id As Short = SysPara.com_id                              '发卡器号
+        Dim sector As Short = SysPara.sector                              '锁扇区
         Dim lockpwd As String = SysPara.pwd                               '锁扇区密码
 
         Dim head As String = "6"
@@ -153,14 +153,14 @@ Public Class frmCardRecord
 
         ' The room code is the last two digits of r_no. For example, "1203" gives "03", which
         ' becomes 3 before the hex conversion.
-        Dim room_type As String = MyFunctions.MyHexToStr(Val(Strings.Right(Me.DataGridView1.CurrentRow.Cells("r_no").Value, 2)))
+        Dim hex_room_no As String = MyFunctions.MyHexToStr(Val(Strings.Right(Me.DataGridView1.CurrentRow.Cells("r_no").Value, 2)))
         Dim hex_card As String = MyFunctions.MyHexToStr(Val(Me.DataGridView1.CurrentRow.Cells("cardno").Value))
 
         Dim cardcontents As String = ""
 
         ' Only lock interfaces 2, 4 and 7 have a content layout. Any other interface stops here
         ' with a message.
-        Select Case lockcom_id
+        Select Case card_id
             Case 2, 4, 7
                 Select Case CardTypeCode
                     ' A guest card carries the room code and the child room. Floor and cleaning
@@ -168,7 +168,7 @@ Public Class frmCardRecord
                     ' together ("000000").
                     Case "01"
                         '宾客卡[AG]
-                        cardcontents = head & hotel_id & hex_b_no & hex_fl_no & room_type & hex_card _
+                        cardcontents = head & hotel_id & hex_b_no & hex_fl_no & hex_room_no & hex_card _
                         & "00" & CardTypeCode & "00000000" & outtime & adddate & card_addate & hex_child_no
                     Case "02"
                         '楼层卡[BG]
@@ -192,7 +192,7 @@ Public Class frmCardRecord
                 Exit Sub
         End Select
 
-        result = COMWriteCard(lockcom_id, b_no, cardcontents, fl_no, lockpwd)
+        result = COMWriteCard(card_id, com_id, cardcontents, sector, lockpwd)
         ' Only a result of 1 counts as success. The record is marked lost and the write is logged
         ' only in that case.
         If result = 1 Then
