@@ -29,7 +29,7 @@ Public Class frmCardRecord
         ' Resize ran while the form was scaled to its font, before its buttons were: size the grid again.
         frmCardRecord_Resize(Me, e)
 
-        '限制系统管理员权限
+        ' The lost card has no layout for interface 6, so its button is off there.
         Select Case SysPara.card_id
             Case 6
                 cmdLostCard.Enabled = False
