@@ -19,15 +19,15 @@ Public Class frmFloor
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Dim stu As New Model.room_floor
-        stu.fl_no = CBflno.Text
-        stu.fl_desc = txtFlDesc.Text
+        Dim floor As New Model.room_floor
+        floor.fl_no = CBflno.Text
+        floor.fl_desc = txtFlDesc.Text
 
         If RBnew.Checked Then
-            If bus.Insert(stu) Then
+            If bus.Insert(floor) Then
                 Dim dr As DataRow = DataSet1.Tables(0).NewRow '新建DATATABLE的一行
-                dr("fl_no") = stu.fl_no
-                dr("fl_desc") = stu.fl_desc
+                dr("fl_no") = floor.fl_no
+                dr("fl_desc") = floor.fl_desc
                 DataSet1.Tables(0).Rows.Add(dr) '附加到表上
                 ' Marks the new row as unchanged so the table matches what was saved.
                 DataSet1.AcceptChanges()
@@ -41,12 +41,12 @@ Public Class frmFloor
                 MsgBox("新增失败！", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "提示")
             End If
         ElseIf RBedit.Checked Then
-            If bus.Update(stu) Then
+            If bus.Update(floor) Then
                 ' The number cannot change in edit mode because the combo is disabled, so Find
                 ' uses the same key that was saved.
-                Dim dr As DataRow = DataSet1.Tables(0).Rows.Find(stu.fl_no)
-                dr("fl_no") = stu.fl_no
-                dr("fl_desc") = stu.fl_desc
+                Dim dr As DataRow = DataSet1.Tables(0).Rows.Find(floor.fl_no)
+                dr("fl_no") = floor.fl_no
+                dr("fl_desc") = floor.fl_desc
                 dr.AcceptChanges()
                 DataSet1.AcceptChanges()
 
@@ -62,7 +62,7 @@ Public Class frmFloor
             End If
 
             If bus.Del(CBflno.Text) Then
-                Dim dr As DataRow = DataSet1.Tables(0).Rows.Find(stu.fl_no)
+                Dim dr As DataRow = DataSet1.Tables(0).Rows.Find(floor.fl_no)
                 DataSet1.Tables(0).Rows.Remove(dr)
                 DataSet1.AcceptChanges()
                 MsgBox("删除成功！", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "提示")
