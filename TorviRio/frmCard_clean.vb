@@ -20,11 +20,11 @@ Public Class frmCard_clean
         Dim hotel_id As String, MyCardNo As String
         Dim order_id As String = ""
 
-        Dim bno As String, flno0 As String, flno1 As String, elog As String, stime As String, etime As String
+        Dim bno As String, flno0 As String, flno1 As String, edate As String, stime As String, etime As String
         Dim rooms As Short
 
-        Dim sh, si As String
-        Dim last_time As String
+        Dim sh, sdate As String
+        Dim last_index As String
         Dim IsOK As Boolean
         Dim bc As Byte
         Dim f() As String
@@ -44,8 +44,8 @@ Public Class frmCard_clean
 
         ' Ten digits in year, month, day, hour, minute order; the daily hours below keep only four
         ' digits.
-        si = Format(DTPSDate.Value, "yyMMddHHmm")
-        elog = Format(DTPEDate.Value, "yyMMddHHmm")
+        sdate = Format(DTPSDate.Value, "yyMMddHHmm")
+        edate = Format(DTPEDate.Value, "yyMMddHHmm")
         sh = Format(DTPSTime.Value, "HHmm")
         stime = sh
         etime = Format(DTPETime.Value, "HHmm")
@@ -71,14 +71,14 @@ Public Class frmCard_clean
         rl = New BLL.rooms
 
         bc = rl.FloorCleanLastIndex(CBbno.SelectedValue, CBflno0.SelectedValue)
-        last_time = MyHexToStr(bc)
+        last_index = MyHexToStr(bc)
 
         Select Case icdev
             Case 2, 7
-                CardDat = cardType + hotel_id + bno + flno0 + "00" + last_time + "00" + si + elog + sh + etime + flno1
+                CardDat = cardType + hotel_id + bno + flno0 + "00" + last_index + "00" + sdate + edate + sh + etime + flno1
 
             Case 4
-                CardDat = cardType + hotel_id + bno + flno0 + "00" + last_time + "00" + si + elog + sh + etime + flno1
+                CardDat = cardType + hotel_id + bno + flno0 + "00" + last_index + "00" + sdate + edate + sh + etime + flno1
 
             Case 6
                 ' Only interface 6 scales the sector by 4 before the write.
@@ -98,7 +98,7 @@ Public Class frmCard_clean
                 bc = flno1
                 flno1 = MyHexToStr(bc)
 
-                CardDat = cardType + MyCardNo + hotel_id + sh + etime + si + elog + "0000" + bno + flno0 + flno1 + "000000000000000000000000000000000000000000000000"
+                CardDat = cardType + MyCardNo + hotel_id + sh + etime + sdate + edate + "0000" + bno + flno0 + flno1 + "000000000000000000000000000000000000000000000000"
 
 
             Case Else
@@ -114,9 +114,9 @@ Public Class frmCard_clean
             MyCardNo = COMGetCardNo(icdev, com_id, tpwd)
             ' If the card number cannot be read back, the last-clean index is recorded as the card
             ' number.
-            If MyCardNo = "" Then MyCardNo = Val(MyStrToByte(last_time))
+            If MyCardNo = "" Then MyCardNo = Val(MyStrToByte(last_index))
 
-            CardRecord(MyCardNo, MyUser.uname, "清洁卡", "", CardrecordUName, "起始时间:" + si + "结束时间:" + elog, CBbno.SelectedValue, CBflno0.SelectedValue, 0)
+            CardRecord(MyCardNo, MyUser.uname, "清洁卡", "", CardrecordUName, "起始时间:" + sdate + "结束时间:" + edate, CBbno.SelectedValue, CBflno0.SelectedValue, 0)
         Else
             MsgBox("写卡失败！", vbInformation, "提示")
         End If
