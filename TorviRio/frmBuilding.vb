@@ -13,7 +13,7 @@ Public Class frmBuilding
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Dim m As New Model.room_building
         Dim rowTemp, rowX As DataRow
-        Dim look As String()
+        Dim questionParts As String()
         m.b_no = CBbno.Text
         m.b_desc = txtBdesc.Text
         If RBnew.Checked Then
@@ -47,8 +47,8 @@ Public Class frmBuilding
                 MsgBox("编辑失败！", MsgBoxStyle.Information, "提示")
             End If
         ElseIf RBdel.Checked Then
-            look = New String() {"确定删除楼栋：", CBbno.Text, " ", txtBdesc.Text, "？慎重操作！"}
-            If MsgBox(String.Concat(look), (MsgBoxStyle.OkCancel Or MsgBoxStyle.Question), "提示") = MsgBoxResult.Cancel Then
+            questionParts = New String() {"确定删除楼栋：", CBbno.Text, " ", txtBdesc.Text, "？慎重操作！"}
+            If MsgBox(String.Concat(questionParts), (MsgBoxStyle.OkCancel Or MsgBoxStyle.Question), "提示") = MsgBoxResult.Cancel Then
                 Return
             End If
             ' The grid row is removed only after the database delete succeeds.
