@@ -39,19 +39,18 @@ Public Class frmCard_urgent
 
         Dim temp As Byte
         temp = CByte(card_type)
-        card_type = MyHexToStr(temp)  ' 换成16进制后为 08 
-        card_type = card_type
+        card_type = MyHexToStr(temp)  ' 换成16进制后为 05 
         hotel_id = RegModel.hotel_id '旅店号
-        Dim S_Time1, E_Time1, typeA, typeB, Reseverd As String
+        Dim S_Time1, E_Time1, typeA, typeB, Reserved As String
         ' Both times keep only minutes, so an end of 23:59:59 is written as 2359.
         S_Time1 = Format(DTPSTime.Value, "yyMMddHHmm")
         E_Time1 = Format(DTPETime.Value, "yyMMddHHmm")
         typeA = "0000"
         typeB = "0000"
-        Reseverd = "CC"
+        Reserved = "CC"
         Select Case card_id
             Case 2, 4, 7
-                data = card_type & hotel_id & "0000000100" & S_Time1 & E_Time1 & typeA & typeB & Reseverd
+                data = card_type & hotel_id & "0000000100" & S_Time1 & E_Time1 & typeA & typeB & Reserved
             Case 6
                 ' As on the time card, interface 6 gets the sector times four.
                 card_area = card_area * 4
@@ -79,7 +78,7 @@ Public Class frmCard_urgent
     End Sub
 
 
-    Private Sub frmCard_manage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCard_urgent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' By default the card runs from midnight today to 23:59 fifteen days later.
         DTPSTime.Value = Today
         DTPETime.Value = Format(Today.AddDays(15), "yyyy-MM-dd 23:59:59")
